@@ -1,0 +1,2 @@
+Public Module DLL_DECLARES
+End Module
