@@ -307,8 +307,8 @@ Module DLL_FUNCTIONS
                 j = 5 * i + 1
                 data1 = hex0(dllMID(data2, j), 2)
                 data3 = hex0(dllMID(data2, j + 1), 2) + hex0(dllMID(data2, j + 2), 2) + hex0(dllMID(data2, j + 3), 2) + hex0(dllMID(data2, j + 4), 2)
-                code1 = HStr2Byte(data1)
-                id1 = HStr2Int(data3)
+                code1 = valHexStrB(data1)
+                id1 = valHexStrI(data3)
                 Select Case code1
                     Case 21
                     Case 33, 34
@@ -343,6 +343,22 @@ Module DLL_FUNCTIONS
             Next
         Next
         Return True
+    End Function
+
+    ''' <summary>
+    ''' Answers 1 when transponders of type trdType can be used with a device of type devType:
+    ''' every device type and transponder type that ELSmobile supports go together; 0 otherwise.
+    ''' </summary>
+    Public Function Check_If_Device_And_Transponder_Go_Together(ByVal devType As Byte, ByVal trdType As Byte) As Integer
+        Select Case devType
+            Case ELSPTYPE, GUARD_TYPE_21, GUARD_TYPE_RF, ACM_TYPE_V1, ACM_TYPE_V2, ACM_TYPE_V3, _
+                 PRO_TYPE_BASIC, PRO_TYPE_BPLUS, PRO_TYPE_49, PRO_TYPE_RF, PRO_TYPE_BS, PRO_TYPE_BS_RF
+                Select Case trdType
+                    Case HITAG2, HITAG1, DEISTER2, DEISTER3, HITAGS, EM1, EM2
+                        Return 1
+                End Select
+        End Select
+        Return 0
     End Function
 
 End Module

@@ -5,19 +5,25 @@ Module ELS_CONSTS_FCTS
 
   Public Const xSETTINGS As String = "Settings"       'Section name for SaveSetting/GetSetting
 
-  Public Const mbs_1 = MsgBoxStyle.OkCancel                                                       'MsgBox Styles, durch MS nicht angeboten
-  Public Const mbs_2 = MsgBoxStyle.AbortRetryIgnore
-  Public Const mbs_3 = MsgBoxStyle.YesNoCancel
-  Public Const mbs_4 = MsgBoxStyle.YesNo
-  Public Const mbs_5 = MsgBoxStyle.RetryCancel
-  Public Const mbs_16 = MsgBoxStyle.Critical
-  Public Const mbs_32 = MsgBoxStyle.Question
-  Public Const mbs_48 = MsgBoxStyle.Exclamation
-  Public Const mbs_64 = MsgBoxStyle.Information
-  Public Const mbs_256 = MsgBoxStyle.DefaultButton2
-  Public Const mbs_512 = MsgBoxStyle.DefaultButton3
-  Public Const mbs_32_4 = MsgBoxStyle.YesNo Or MsgBoxStyle.Question
-  Public Const mbs_256_32_4 = MsgBoxStyle.YesNo Or MsgBoxStyle.Question Or MsgBoxStyle.DefaultButton2
+  Public Const mbs_1 As MsgBoxStyle = MsgBoxStyle.OkCancel                                                       'MsgBox Styles, durch MS nicht angeboten
+  Public Const mbs_2 As MsgBoxStyle = MsgBoxStyle.AbortRetryIgnore
+  Public Const mbs_3 As MsgBoxStyle = MsgBoxStyle.YesNoCancel
+  Public Const mbs_4 As MsgBoxStyle = MsgBoxStyle.YesNo
+  Public Const mbs_5 As MsgBoxStyle = MsgBoxStyle.RetryCancel
+  Public Const mbs_16 As MsgBoxStyle = MsgBoxStyle.Critical
+  Public Const mbs_32 As MsgBoxStyle = MsgBoxStyle.Question
+  Public Const mbs_48 As MsgBoxStyle = MsgBoxStyle.Exclamation
+  Public Const mbs_64 As MsgBoxStyle = MsgBoxStyle.Information
+  Public Const mbs_256 As MsgBoxStyle = MsgBoxStyle.DefaultButton2
+  Public Const mbs_512 As MsgBoxStyle = MsgBoxStyle.DefaultButton3
+  Public Const mbs_32_4 As MsgBoxStyle = MsgBoxStyle.YesNo Or MsgBoxStyle.Question
+  Public Const mbs_256_32_4 As MsgBoxStyle = MsgBoxStyle.YesNo Or MsgBoxStyle.Question Or MsgBoxStyle.DefaultButton2
+  'Mauszeiger (VB6 MousePointerConstants), die MousePointer und ScreenMousePointer annehmen
+  Public Const mpDefault As Integer = 0
+  Public Const mpHourGlass As Integer = 11
+  Public Const mpArrowHourGlass As Integer = 13
+  Public Const vbDefault As Integer = 0
+  Public Const vbHourglass As Integer = 11
 
   Public Const sp_0 As String = ""      'keine Leerstelle
   Public Const sp_1 As String = " "     'eine Leerstelle

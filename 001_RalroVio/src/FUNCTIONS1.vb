@@ -57,6 +57,19 @@ Module FUNCTIONS1
 
     End Function
 
+    Private TimePassedStart As Integer
+
+    ''' <summary>
+    ''' TIME_PASSED(0) restarts the timer. TIME_PASSED(msec) answers 1 once msec milliseconds have
+    ''' passed since the last restart, and restarts the timer then; otherwise it answers 0.
+    ''' </summary>
+    Public Function TIME_PASSED(ByVal msec As Integer) As Integer
+        If msec > 0 AndAlso Environment.TickCount - TimePassedStart < msec Then Return 0
+        TimePassedStart = Environment.TickCount
+        If msec > 0 Then Return 1
+        Return 0
+    End Function
+
     '''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''
     ' Anzeige einer Messagebox (internationalisiert!)
     '''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''
@@ -213,7 +226,7 @@ L1:
     Public Function addReg(ByRef Schluessel As String, ByRef wert As String) As Boolean
         Dim fOk As Boolean
         ' Registry-Funktion 
-        fOk = SetUserKeyString("Software\NorroRen\ELSmobile", Schluessel, wert)
+        fOk = SetUserKeyString(SOLTEDOR_REG_PATH, Schluessel, wert)
         addReg = fOk
     End Function
 
@@ -222,7 +235,7 @@ L1:
         Dim v As String
         v = ""
         ' Registry-Funktion 
-        fOk = QueryUserKeyString("Software\NorroRen\ELSmobile", Schluessel, v)
+        fOk = QueryUserKeyString(SOLTEDOR_REG_PATH, Schluessel, v)
         ' A missing key or a failed read gives an empty string, never Nothing.
         If fOk = False Then v = ""
         readReg = v
@@ -325,7 +338,7 @@ L1:
         ' Text longer than 8 characters returns 0.
         If Len(binStr) <= 8 Then
             For f = 1 To Len(binStr)
-                v = v * &H100
+                v = v << 8
                 v = v + AscW(Mid(binStr, f, 1))
             Next f
             binStr2Long = v

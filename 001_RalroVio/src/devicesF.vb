@@ -468,7 +468,7 @@ skipIt:
                 lTmp = dllMID(sTemp, lIdx1)
                 If lTmp = newType Then ' right type
                     ' Authoriser number.
-                    lNr = Wchars2integer(Mid(sTemp, lIdx1 + 1, 4), 4)
+                    lNr = binStr2Long(Mid(sTemp, lIdx1 + 1, 4))
                     If lNr = lFIdx Then ' right number
                         foundIt = True
                         Exit For
@@ -715,7 +715,7 @@ skipIt:
                 MousePointer = 11
                 editDevicesF.LoadForm()
                 ' Slots run from 0 to 199, so the slot fits the Byte that CInt2Byte returns.
-                editDevicesF.devID2edit = CInt2Byte(lIdx) ' set access key of the device in the DB
+                editDevicesF.set_devID2edit(CInt2Byte(lIdx)) ' set access key of the device in the DB
                 MousePointer = 0
                 lDlgResult = editDevicesF.ShowDialog()
                 Pause(50)
@@ -1008,7 +1008,7 @@ skipIt:
         If MsgBox1(t(159), MsgBoxStyle.Exclamation Or MsgBoxStyle.YesNo, "[?]") = MsgBoxResult.Yes Then
             MousePointer = 11
             editDevicesF.LoadForm()
-            editDevicesF.devID2edit = CInt2Byte(newFKey) ' set access key of the device in the DB
+            editDevicesF.set_devID2edit(CInt2Byte(newFKey)) ' set access key of the device in the DB
             MousePointer = 0
             lDlgResult = editDevicesF.ShowDialog()
             Pause(50)
@@ -1226,7 +1226,7 @@ skipIt:
         If MsgBox1(t(159), MsgBoxStyle.Exclamation Or MsgBoxStyle.YesNo, "[?]") = MsgBoxResult.Yes Then
             MousePointer = 11
             editDevicesF.LoadForm()
-            editDevicesF.devID2edit = CInt2Byte(newFKey) ' set access key of the device in the DB
+            editDevicesF.set_devID2edit(CInt2Byte(newFKey)) ' set access key of the device in the DB
             MousePointer = 0
             lDlgResult = editDevicesF.ShowDialog()
             Pause(50)
@@ -1425,7 +1425,7 @@ skipIt:
         If MsgBox1(t(159), MsgBoxStyle.Exclamation Or MsgBoxStyle.YesNo, "[?]") = MsgBoxResult.Yes Then
             MousePointer = 11
             editDevicesF.LoadForm()
-            editDevicesF.devID2edit = CInt2Byte(newFKey) ' set access key of the device in the DB
+            editDevicesF.set_devID2edit(CInt2Byte(newFKey)) ' set access key of the device in the DB
             MousePointer = 0
             lDlgResult = editDevicesF.ShowDialog()
             Pause(50)

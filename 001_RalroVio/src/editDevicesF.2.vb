@@ -1,6 +1,5 @@
 Option Strict Off
 Option Explicit On
-Imports RalroVio.mobileFormat
 Partial Friend Class editDevicesF
 	Inherits System.Windows.Forms.Form
 

@@ -76,11 +76,11 @@ Partial Friend Class editDevicesF
 					' at 1, 6 and 11, then four ID bytes. A marker of 255 ends the list, and each
 					' later reader is shown only when every earlier one is present.
 					If Asc(Mid(telStr, 1, 1)) <> 255 Then 'j,a
-						TXT_Rd1.Text = Strings.Right("00" & Hex(AscW(Mid(telStr, 2, 1))), 2) & Strings.Right("00" & Hex(AscW(Mid(telStr, 3, 1))), 2) & Strings.Right("00" & Hex(AscW(Mid(telStr, 4, 1))), 2) & Strings.Right("00" & Hex(AscW(Mid(telStr, 5, 1))), 2) 'j
+						TXT_Rd1.Text = Microsoft.VisualBasic.Strings.Right("00" & Hex(AscW(Mid(telStr, 2, 1))), 2) & Microsoft.VisualBasic.Strings.Right("00" & Hex(AscW(Mid(telStr, 3, 1))), 2) & Microsoft.VisualBasic.Strings.Right("00" & Hex(AscW(Mid(telStr, 4, 1))), 2) & Microsoft.VisualBasic.Strings.Right("00" & Hex(AscW(Mid(telStr, 5, 1))), 2) 'j
 						If AscW(Mid(telStr, 6, 1)) <> 255 Then 'a
-							TXT_Rd2.Text = Strings.Right("00" & Hex(AscW(Mid(telStr, 7, 1))), 2) & Strings.Right("00" & Hex(AscW(Mid(telStr, 8, 1))), 2) & Strings.Right("00" & Hex(AscW(Mid(telStr, 9, 1))), 2) & Strings.Right("00" & Hex(AscW(Mid(telStr, 10, 1))), 2) 'j
+							TXT_Rd2.Text = Microsoft.VisualBasic.Strings.Right("00" & Hex(AscW(Mid(telStr, 7, 1))), 2) & Microsoft.VisualBasic.Strings.Right("00" & Hex(AscW(Mid(telStr, 8, 1))), 2) & Microsoft.VisualBasic.Strings.Right("00" & Hex(AscW(Mid(telStr, 9, 1))), 2) & Microsoft.VisualBasic.Strings.Right("00" & Hex(AscW(Mid(telStr, 10, 1))), 2) 'j
 							If AscW(Mid(telStr, 11, 1)) <> 255 Then 'a
-								TXT_Rd3.Text = Strings.Right("00" & Hex(AscW(Mid(telStr, 12, 1))), 2) & Strings.Right("00" & Hex(AscW(Mid(telStr, 13, 1))), 2) & Strings.Right("00" & Hex(AscW(Mid(telStr, 14, 1))), 2) & Strings.Right("00" & Hex(AscW(Mid(telStr, 15, 1))), 2) 'j
+								TXT_Rd3.Text = Microsoft.VisualBasic.Strings.Right("00" & Hex(AscW(Mid(telStr, 12, 1))), 2) & Microsoft.VisualBasic.Strings.Right("00" & Hex(AscW(Mid(telStr, 13, 1))), 2) & Microsoft.VisualBasic.Strings.Right("00" & Hex(AscW(Mid(telStr, 14, 1))), 2) & Microsoft.VisualBasic.Strings.Right("00" & Hex(AscW(Mid(telStr, 15, 1))), 2) 'j
 							Else
 								TXT_Rd3.Text = ""
 							End If
@@ -100,11 +100,11 @@ Partial Friend Class editDevicesF
 					If iRd > 0 And AscW(Mid(telStr, 3, 1)) = xRd Then 'j,a
 						' Each char code becomes two hex digits, so codes 1, 2, 171, 12 give
 						' "0102AB0C".
-						TXT_Rd1.Text = Strings.Right("00" & Hex(AscW(Mid(telStr, 4, 1))), 2) & Strings.Right("00" & Hex(AscW(Mid(telStr, 5, 1))), 2) & Strings.Right("00" & Hex(AscW(Mid(telStr, 6, 1))), 2) & Strings.Right("00" & Hex(AscW(Mid(telStr, 7, 1))), 2) 'j
+						TXT_Rd1.Text = Microsoft.VisualBasic.Strings.Right("00" & Hex(AscW(Mid(telStr, 4, 1))), 2) & Microsoft.VisualBasic.Strings.Right("00" & Hex(AscW(Mid(telStr, 5, 1))), 2) & Microsoft.VisualBasic.Strings.Right("00" & Hex(AscW(Mid(telStr, 6, 1))), 2) & Microsoft.VisualBasic.Strings.Right("00" & Hex(AscW(Mid(telStr, 7, 1))), 2) 'j
 						If iRd > 1 And AscW(Mid(telStr, 8, 1)) = xRd Then 'a
-							TXT_Rd2.Text = Strings.Right("00" & Hex(AscW(Mid(telStr, 9, 1))), 2) & Strings.Right("00" & Hex(AscW(Mid(telStr, 10, 1))), 2) & Strings.Right("00" & Hex(AscW(Mid(telStr, 11, 1))), 2) & Strings.Right("00" & Hex(AscW(Mid(telStr, 12, 1))), 2) 'j
+							TXT_Rd2.Text = Microsoft.VisualBasic.Strings.Right("00" & Hex(AscW(Mid(telStr, 9, 1))), 2) & Microsoft.VisualBasic.Strings.Right("00" & Hex(AscW(Mid(telStr, 10, 1))), 2) & Microsoft.VisualBasic.Strings.Right("00" & Hex(AscW(Mid(telStr, 11, 1))), 2) & Microsoft.VisualBasic.Strings.Right("00" & Hex(AscW(Mid(telStr, 12, 1))), 2) 'j
 							If iRd > 2 And AscW(Mid(telStr, 13, 1)) = xRd Then 'a
-								TXT_Rd3.Text = Strings.Right("00" & Hex(AscW(Mid(telStr, 14, 1))), 2) & Strings.Right("00" & Hex(AscW(Mid(telStr, 15, 1))), 2) & Strings.Right("00" & Hex(AscW(Mid(telStr, 16, 1))), 2) & Strings.Right("00" & Hex(AscW(Mid(telStr, 17, 1))), 2) 'j
+								TXT_Rd3.Text = Microsoft.VisualBasic.Strings.Right("00" & Hex(AscW(Mid(telStr, 14, 1))), 2) & Microsoft.VisualBasic.Strings.Right("00" & Hex(AscW(Mid(telStr, 15, 1))), 2) & Microsoft.VisualBasic.Strings.Right("00" & Hex(AscW(Mid(telStr, 16, 1))), 2) & Microsoft.VisualBasic.Strings.Right("00" & Hex(AscW(Mid(telStr, 17, 1))), 2) 'j
 							Else
 								TXT_Rd3.Text = ""
 							End If

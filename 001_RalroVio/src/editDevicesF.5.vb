@@ -142,7 +142,7 @@ Partial Friend Class editDevicesF
                         ' Left-pad to eight hex digits and keep the rightmost eight, so longer
                         ' input is cut from the left. For example, "1A2B" becomes "00001A2B",
                         ' which is added as the four bytes 00 00 1A 2B.
-                        trd = Strings.Right("00000000" & TXT_Rd1.Text, 8)
+                        trd = Microsoft.VisualBasic.Strings.Right("00000000" & TXT_Rd1.Text, 8)
                         V_bin32 = V_bin32 & dllChr(valHexStrD(Mid$(trd, 1, 2)))
                         V_bin32 = V_bin32 & dllChr(valHexStrD(Mid$(trd, 3, 2)))
                         V_bin32 = V_bin32 & dllChr(valHexStrD(Mid$(trd, 5, 2)))
@@ -153,11 +153,11 @@ Partial Friend Class editDevicesF
                             ' IDs are compared in their padded form, so "1A" and "0001A" count as
                             ' the same. A duplicate here skips ID #2 and also ID #3, because #3 is
                             ' only handled in the Else branch.
-                            If Strings.Right("00000000" & TXT_Rd2.Text, 8) = Strings.Right("00000000" & TXT_Rd1.Text, 8) Then
+                            If Microsoft.VisualBasic.Strings.Right("00000000" & TXT_Rd2.Text, 8) = Microsoft.VisualBasic.Strings.Right("00000000" & TXT_Rd1.Text, 8) Then
                                 MsgBox1(t(484), MsgBoxStyle.Exclamation, "[!]")
                             Else
                                 V_bin32 = V_bin32 & dllChr(rc)
-                                trd = Strings.Right("00000000" & TXT_Rd2.Text, 8)
+                                trd = Microsoft.VisualBasic.Strings.Right("00000000" & TXT_Rd2.Text, 8)
                                 V_bin32 = V_bin32 & dllChr(valHexStrD(Mid$(trd, 1, 2)))
                                 V_bin32 = V_bin32 & dllChr(valHexStrD(Mid$(trd, 3, 2)))
                                 V_bin32 = V_bin32 & dllChr(valHexStrD(Mid$(trd, 5, 2)))
@@ -165,11 +165,11 @@ Partial Friend Class editDevicesF
 
                                 ' add read ID #3
                                 If Len(TXT_Rd3.Text) > 0 Then
-                                    If (Strings.Right("00000000" & TXT_Rd3.Text, 8) = Strings.Right("00000000" & TXT_Rd2.Text, 8)) Or (Strings.Right("00000000" & TXT_Rd3.Text, 8) = Strings.Right("00000000" & TXT_Rd1.Text, 8)) Then
+                                    If (Microsoft.VisualBasic.Strings.Right("00000000" & TXT_Rd3.Text, 8) = Microsoft.VisualBasic.Strings.Right("00000000" & TXT_Rd2.Text, 8)) Or (Microsoft.VisualBasic.Strings.Right("00000000" & TXT_Rd3.Text, 8) = Microsoft.VisualBasic.Strings.Right("00000000" & TXT_Rd1.Text, 8)) Then
                                         MsgBox1(t(484), MsgBoxStyle.Exclamation, "[!]")
                                     Else
                                         V_bin32 = V_bin32 & dllChr(rc)
-                                        trd = Strings.Right("00000000" & TXT_Rd3.Text, 8)
+                                        trd = Microsoft.VisualBasic.Strings.Right("00000000" & TXT_Rd3.Text, 8)
                                         V_bin32 = V_bin32 & dllChr(valHexStrD(Mid$(trd, 1, 2)))
                                         V_bin32 = V_bin32 & dllChr(valHexStrD(Mid$(trd, 3, 2)))
                                         V_bin32 = V_bin32 & dllChr(valHexStrD(Mid$(trd, 5, 2)))
@@ -517,7 +517,7 @@ Partial Friend Class editDevicesF
 
             ' The three LOC bytes are also shown as six hex digits, each padded to two digits; for
             ' example, 5 is shown as "05".
-            MsgBox1(t(7) & ": " & LOC_unused & vbCrLf & t(154) & ": " & vbCrLf & binStr & " [" & Strings.Right("00" & Hex$(LOC_rights), 2) & Strings.Right("00" & Hex$(LOC_clock_MSB), 2) & Strings.Right("00" & Hex$(LOC_clock_LSB), 2) & "]" & vbCrLf & t(196) & ": " & RefDateModeStr, MsgBoxStyle.Information, "[!]")
+            MsgBox1(t(7) & ": " & LOC_unused & vbCrLf & t(154) & ": " & vbCrLf & binStr & " [" & Microsoft.VisualBasic.Strings.Right("00" & Hex$(LOC_rights), 2) & Microsoft.VisualBasic.Strings.Right("00" & Hex$(LOC_clock_MSB), 2) & Microsoft.VisualBasic.Strings.Right("00" & Hex$(LOC_clock_LSB), 2) & "]" & vbCrLf & t(196) & ": " & RefDateModeStr, MsgBoxStyle.Information, "[!]")
 
         Else
             ' This is shown when the selected transponder has no LOC record for this device.

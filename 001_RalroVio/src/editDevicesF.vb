@@ -1,5 +1,4 @@
 Imports System.ComponentModel
-Imports skUtilities
 Imports System.Windows.Forms
 
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _

@@ -88,7 +88,7 @@ Friend Class editTimezonesF
                     ' "08:00-17:30". A first byte of 255 marks an empty period.
                     If dllMID(TZstr, ctr) < 255 Then
 
-                        GRD_Timezone.Item(ctr2, ctr3).Value = Strings.Right("00" & dllMID(TZstr, ctr), 2) & ":" & Strings.Right("00" & dllMID(TZstr, ctr + 1), 2) & "-" & Strings.Right("00" & dllMID(TZstr, ctr + 2), 2) & ":" & Strings.Right("00" & dllMID(TZstr, ctr + 3), 2)
+                        GRD_Timezone.Item(ctr2, ctr3).Value = Microsoft.VisualBasic.Strings.Right("00" & dllMID(TZstr, ctr), 2) & ":" & Microsoft.VisualBasic.Strings.Right("00" & dllMID(TZstr, ctr + 1), 2) & "-" & Microsoft.VisualBasic.Strings.Right("00" & dllMID(TZstr, ctr + 2), 2) & ":" & Microsoft.VisualBasic.Strings.Right("00" & dllMID(TZstr, ctr + 3), 2)
 
                     Else
                         GRD_Timezone.Item(ctr2, ctr3).Value = ""
@@ -490,7 +490,7 @@ Friend Class editTimezonesF
                     Exit Sub
                 End If
 
-                GRD_Timezone.Item(ctr2, ctr3 - 1).Value = Strings.Right("00" & von1, 2) & ":" & Strings.Right("00" & bis1, 2) & "-" & Strings.Right("00" & von2, 2) & ":" & Strings.Right("00" & bis2, 2)
+                GRD_Timezone.Item(ctr2, ctr3 - 1).Value = Microsoft.VisualBasic.Strings.Right("00" & von1, 2) & ":" & Microsoft.VisualBasic.Strings.Right("00" & bis1, 2) & "-" & Microsoft.VisualBasic.Strings.Right("00" & von2, 2) & ":" & Microsoft.VisualBasic.Strings.Right("00" & bis2, 2)
 
                 newTZstring = Mid(newTZstring, 1, planspeicherpos - 1) & dllChr(von1) & dllChr(bis1) & dllChr(von2) & dllChr(bis2) & Mid(newTZstring, planspeicherpos + 4)
 
@@ -522,7 +522,7 @@ Friend Class editTimezonesF
 
                     If dllMID(newTZstring, ctr) < 255 Then
 
-                        GRD_Timezone.Item(ctr2, ctr3 - 1).Value = Strings.Right("00" & dllMID(newTZstring, ctr), 2) & ":" & Strings.Right("00" & dllMID(newTZstring, ctr + 1), 2) & "-" & Strings.Right("00" & dllMID(newTZstring, ctr + 2), 2) & ":" & Strings.Right("00" & dllMID(newTZstring, ctr + 3), 2)
+                        GRD_Timezone.Item(ctr2, ctr3 - 1).Value = Microsoft.VisualBasic.Strings.Right("00" & dllMID(newTZstring, ctr), 2) & ":" & Microsoft.VisualBasic.Strings.Right("00" & dllMID(newTZstring, ctr + 1), 2) & "-" & Microsoft.VisualBasic.Strings.Right("00" & dllMID(newTZstring, ctr + 2), 2) & ":" & Microsoft.VisualBasic.Strings.Right("00" & dllMID(newTZstring, ctr + 3), 2)
 
                     Else
                         GRD_Timezone.Item(ctr2, ctr3 - 1).Value = ""

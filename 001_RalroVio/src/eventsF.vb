@@ -981,8 +981,8 @@ Friend Class eventsF
 
 		DevNumStr = DeviceTree.SelectedNode.Text
 
-		EvTNr = HStr2Byte(TempStr)
-		EvDevNr = HStr2Int(EvDevNrStr)
+		EvTNr = valHexStrB(TempStr)
+		EvDevNr = valHexStrI(EvDevNrStr)
 		Dim text1 As String
 		text1 = Format2(hex0(EvTNr, 2) + "." + hex0(EvDevNr, 8), DevNumStr)
 		If MsgBox1(text1 & vbCrLf & t(69), MsgBoxStyle.YesNo, "[?]") = MsgBoxResult.No Then Exit Sub
@@ -1085,8 +1085,8 @@ Friend Class eventsF
 		If TempStr + "." + DevNumStr = lastDeviceName Then Exit Sub
 		lastDeviceName = TempStr + "." + DevNumStr
 
-		EvTNr = HStr2Byte(TempStr)
-		EvDevNr = HStr2Int(DevNumStr)
+		EvTNr = valHexStrB(TempStr)
+		EvDevNr = valHexStrI(DevNumStr)
 
 		Dim TXT_DevName As String = DeviceTree.SelectedNode.Text
 		show_Evt(EvTNr, EvDevNr, TXT_DevName)
@@ -1155,7 +1155,7 @@ Friend Class eventsF
 				                                  hex0(dllMID(Thelper, microdelay + 2), 2) +
 				                                  hex0(dllMID(Thelper, microdelay + 3), 2) +
 				                                  hex0(dllMID(Thelper, microdelay + 4), 2)
-				TypID = HStr2Byte(impulskontrolle)
+				TypID = valHexStrB(impulskontrolle)
 				Select Case TypID
 					Case 21
 						Icon_ID_Value = ICON_IDX.ICON_ELSP
@@ -1191,7 +1191,7 @@ Friend Class eventsF
 						Icon_ID_Value = -1
 						xTXT_DEV = "<Unknown device type: " + AddChr34(impulskontrolle) + ">"
 				End Select
-				DevID = ELS_DBfindELSdeviceID(TypID, HStr2Int(outstr))
+				DevID = ELS_DBfindELSdeviceID(TypID, valHexStrI(outstr))
 				xTXT_TYP = "TYP_" + impulskontrolle
 				' counter runs across all types and never restarts. Its value becomes the node
 				' name that DoMenuAction later parses.

@@ -439,7 +439,7 @@ Get_DOM_Servicedata:
             AppendText(t(45) & vbCrLf)
         Else
             ' show the device version in the status windows
-            DOM_ID = Mid(Hex(code_firmware), 1, 1) & "." & Strings.Right(Hex(code_firmware), 1) & _
+            DOM_ID = Mid(Hex(code_firmware), 1, 1) & "." & Microsoft.VisualBasic.Strings.Right(Hex(code_firmware), 1) & _
                 " - " & hex0(L_FW_Version, 2) & "." & hex0(FW_Type, 2) & ".20" & hex0(hardware, 2)
             AppendText(t(51) & ": " & AddChr34(DOM_ID) & vbCrLf)
 
@@ -848,7 +848,7 @@ Get_DOM_Servicedata:
                 ' digits plus the number as 8: hc &H12 and lc &H1A2B give "01200001A2B".
                 For i = 0 To 2999
                     If ELS_DBgetTransponder(i, TDC8_idc_hc, TDC8_idc_lc, Data2, key, Data) = 1 AndAlso ELS_DBreadLOC(DeviceID, i, LOC_Flag, in1, in2, porti) = 1 Then
-                        sortTRD(filler2) = Strings.Right("00" & Hex(TDC8_idc_hc), 3) & Strings.Right("00000000" & Hex(TDC8_idc_lc), 8)
+                        sortTRD(filler2) = Microsoft.VisualBasic.Strings.Right("00" & Hex(TDC8_idc_hc), 3) & Microsoft.VisualBasic.Strings.Right("00000000" & Hex(TDC8_idc_lc), 8)
                         sortID(filler2) = i
                         filler2 = filler2 + 1
                     End If

@@ -105,7 +105,7 @@ Partial Class rfioconfigF
         Me.txtDesc.EditBackColor = System.Drawing.SystemColors.Window
         Me.txtDesc.ErrorForeColor = System.Drawing.Color.Red
         Me.txtDesc.HexLength = 0
-        Me.txtDesc.KeyCheck = galrarel.ctrl_txt.KeyCheckEnum.All
+        Me.txtDesc.KeyCheck = galrarel.ctrl_txt.KeyCheckEnum.kcNone
         Me.txtDesc.Location = New System.Drawing.Point(154, 28)
         Me.txtDesc.MaxLength = 60
         Me.txtDesc.MaxValue = 0
@@ -145,7 +145,7 @@ Partial Class rfioconfigF
         Me.txtEventTime4.EditBackColor = System.Drawing.SystemColors.Window
         Me.txtEventTime4.ErrorForeColor = System.Drawing.Color.Red
         Me.txtEventTime4.HexLength = 0
-        Me.txtEventTime4.KeyCheck = galrarel.ctrl_txt.KeyCheckEnum.NaturalNumbers
+        Me.txtEventTime4.KeyCheck = galrarel.ctrl_txt.KeyCheckEnum.kcInteger
         Me.txtEventTime4.Location = New System.Drawing.Point(402, 94)
         Me.txtEventTime4.MaxLength = 3
         Me.txtEventTime4.MaxValue = 255
@@ -182,7 +182,7 @@ Partial Class rfioconfigF
         Me.txtEventTime3.EditBackColor = System.Drawing.SystemColors.Window
         Me.txtEventTime3.ErrorForeColor = System.Drawing.Color.Red
         Me.txtEventTime3.HexLength = 0
-        Me.txtEventTime3.KeyCheck = galrarel.ctrl_txt.KeyCheckEnum.NaturalNumbers
+        Me.txtEventTime3.KeyCheck = galrarel.ctrl_txt.KeyCheckEnum.kcInteger
         Me.txtEventTime3.Location = New System.Drawing.Point(402, 70)
         Me.txtEventTime3.MaxLength = 3
         Me.txtEventTime3.MaxValue = 255
@@ -219,7 +219,7 @@ Partial Class rfioconfigF
         Me.txtEventTime2.EditBackColor = System.Drawing.SystemColors.Window
         Me.txtEventTime2.ErrorForeColor = System.Drawing.Color.Red
         Me.txtEventTime2.HexLength = 0
-        Me.txtEventTime2.KeyCheck = galrarel.ctrl_txt.KeyCheckEnum.NaturalNumbers
+        Me.txtEventTime2.KeyCheck = galrarel.ctrl_txt.KeyCheckEnum.kcInteger
         Me.txtEventTime2.Location = New System.Drawing.Point(402, 47)
         Me.txtEventTime2.MaxLength = 3
         Me.txtEventTime2.MaxValue = 255
@@ -256,7 +256,7 @@ Partial Class rfioconfigF
         Me.txtEventTime1.EditBackColor = System.Drawing.SystemColors.Window
         Me.txtEventTime1.ErrorForeColor = System.Drawing.Color.Red
         Me.txtEventTime1.HexLength = 0
-        Me.txtEventTime1.KeyCheck = galrarel.ctrl_txt.KeyCheckEnum.NaturalNumbers
+        Me.txtEventTime1.KeyCheck = galrarel.ctrl_txt.KeyCheckEnum.kcInteger
         Me.txtEventTime1.Location = New System.Drawing.Point(402, 24)
         Me.txtEventTime1.MaxLength = 3
         Me.txtEventTime1.MaxValue = 255
@@ -311,7 +311,7 @@ Partial Class rfioconfigF
         Me.txtZeitB.EditBackColor = System.Drawing.SystemColors.Window
         Me.txtZeitB.ErrorForeColor = System.Drawing.Color.Red
         Me.txtZeitB.HexLength = 0
-        Me.txtZeitB.KeyCheck = galrarel.ctrl_txt.KeyCheckEnum.NaturalNumbers
+        Me.txtZeitB.KeyCheck = galrarel.ctrl_txt.KeyCheckEnum.kcInteger
         Me.txtZeitB.Location = New System.Drawing.Point(182, 106)
         Me.txtZeitB.MaxLength = 3
         Me.txtZeitB.MaxValue = 255
@@ -333,7 +333,7 @@ Partial Class rfioconfigF
         Me.txtZeitA.EditBackColor = System.Drawing.SystemColors.Window
         Me.txtZeitA.ErrorForeColor = System.Drawing.Color.Red
         Me.txtZeitA.HexLength = 0
-        Me.txtZeitA.KeyCheck = galrarel.ctrl_txt.KeyCheckEnum.NaturalNumbers
+        Me.txtZeitA.KeyCheck = galrarel.ctrl_txt.KeyCheckEnum.kcInteger
         Me.txtZeitA.Location = New System.Drawing.Point(182, 84)
         Me.txtZeitA.MaxLength = 3
         Me.txtZeitA.MaxValue = 255
