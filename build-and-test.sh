@@ -1,0 +1,11 @@
+#!/usr/bin/env bash
+# Builds everything (stand-ins, galrarel, the program, the example, the tests) and runs the tests
+# under Mono. Needs DISPLAY set to an X server (e.g. Xvfb). Exits non-zero when the build or a test fails.
+set -euo pipefail
+cd "$(dirname "$0")"
+
+dotnet build ELSmobile.sln -c Release -nologo -v q
+
+PACKAGES="$(dotnet nuget locals global-packages --list | sed 's/^global-packages: *//')"
+MONO_IOMAP=all mono "${PACKAGES%/}/xunit.runner.console/2.9.3/tools/net48/xunit.console.exe" \
+  tests/ELSmobile.Tests/bin/Release/net48/ELSmobile.Tests.dll -nologo
