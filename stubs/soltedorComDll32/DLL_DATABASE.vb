@@ -16,7 +16,7 @@
 ' of a block that is neither all 0 nor all 255, appended after those already stored, without duplicates.
 Partial Public Module DLL_DECLARES
 
-    Private Const MAGIC As String = "ELSmobile stand-in database 1"
+    Private Const MAGIC As String = "DLL_DECLARES stand-in database 1"
     Private Const NDEV As Integer = 200, NTRD As Integer = 3000
 
     Private Class Dev
@@ -91,7 +91,7 @@ Partial Public Module DLL_DECLARES
         dbDir = dir : dbOpen = True : dbForeign = False
         ClearAll()
         Dim f = dir & "ELSmobile.db"
-        If Not File.Exists(f) Then Exit Sub
+        If Not File.Exists(f) OrElse New FileInfo(f).Length = 0 Then Exit Sub
         Try
             Using r As New BinaryReader(File.OpenRead(f))
                 If Text.Encoding.ASCII.GetString(r.ReadBytes(MAGIC.Length)) <> MAGIC Then Throw New InvalidDataException()
