@@ -7,14 +7,23 @@
 #include <dlfcn.h>
 
 #ifdef KERNEL32
-/* Nonzero when the named file exists. The path comes as UTF-16 and may use backslashes. */
-int32_t LoadLibraryW(const uint16_t *name)
+/* Nonzero when the named file exists. The path may use backslashes. It comes as UTF-16, or, as
+   Mono marshals a VB Declare's ByVal String (vbbyrefstr), as 8-bit text. */
+int32_t LoadLibraryW(const void *name)
 {
+    const uint8_t *b = name;
+    const uint16_t *w = name;
     char path[4096];
     size_t n = 0;
+    int wide;
+    unsigned c;
     if (!name) return 0;
-    for (; name[n] && n < sizeof(path) - 1; n++)
-        path[n] = name[n] == '\\' ? '/' : (name[n] < 128 ? (char)name[n] : '?');
+    wide = b[0] && !b[1];
+    for (; n < sizeof(path) - 1; n++) {
+        c = wide ? w[n] : b[n];
+        if (!c) break;
+        path[n] = c == '\\' ? '/' : (c < 256 ? (char)c : '?');
+    }
     path[n] = 0;
     return access(path, F_OK) == 0 ? 1 : 0;
 }
