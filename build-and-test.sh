@@ -7,5 +7,6 @@ cd "$(dirname "$0")"
 dotnet build ELSmobile.sln -c Release -nologo -v q
 
 PACKAGES="$(dotnet nuget locals global-packages --list | sed 's/^global-packages: *//')"
-MONO_IOMAP=all mono "${PACKAGES%/}/xunit.runner.console/2.9.3/tools/net48/xunit.console.exe" \
-  tests/ELSmobile.Tests/bin/Release/net48/ELSmobile.Tests.dll -nologo
+# The tests keep their settings in a registry of their own: Mono's lies under $HOME.
+HOME="$(mktemp -d)" MONO_IOMAP=all mono "${PACKAGES%/}/xunit.runner.console/2.9.3/tools/net48/xunit.console.exe" \
+  tests/ELSmobile.Tests/bin/Release/net48/ELSmobile.Tests.dll -nologo -noshadow

@@ -36,6 +36,11 @@ Friend Module UI
         If failure IsNot Nothing Then Runtime.ExceptionServices.ExceptionDispatchInfo.Capture(failure).Throw()
     End Sub
 
+    ''' <summary>Runs act from the message loop, after what runs now, as a queued user action.</summary>
+    Public Sub Later(ByVal act As Action)
+        Host.BeginInvoke(act)
+    End Sub
+
     ''' <summary>Calls a form's private handler, as its control's event would.</summary>
     Public Function Raise(ByVal target As Object, ByVal handler As String, ParamArray args() As Object) As Object
         Dim m = target.GetType().GetMethod(handler, BindingFlags.Instance Or BindingFlags.Static Or BindingFlags.NonPublic Or BindingFlags.Public)
@@ -137,6 +142,13 @@ End Class
 ''' file, MainInit, the English texts, the database and, where asked, the demo data.
 ''' </summary>
 Friend Module TestProgram
+    ''' <summary>The program's default form instances, as its own code reaches them.</summary>
+    Public ReadOnly Property Program As Global.RalroVio.My.MyProject.MyForms
+        Get
+            Return Global.RalroVio.My.MyProject.Forms
+        End Get
+    End Property
+
     Private DemoCopy As String
 
     Public ReadOnly Property Folder As String
@@ -149,8 +161,10 @@ Friend Module TestProgram
         If AppTitle <> "" Then Exit Sub
         Dim dir = Path.Combine(Path.GetTempPath(), "elsmobile-tests-" & Process.GetCurrentProcess().Id)
         Directory.CreateDirectory(dir)
-        Environment.SetEnvironmentVariable("MONO_REGISTRY_PATH", Path.Combine(dir, "registry"))
-        File.Copy(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "ELSmobile.lg"), Path.Combine(dir, "ELSmobile.lg"), True)
+        ' The files that the program's folder holds beside it.
+        For Each f In {"ELSmobile.lg", "soltedorComDll32.dll"}
+            File.Copy(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, f), Path.Combine(dir, f), True)
+        Next
         CreateNewUserKey("Software", "SOLTEDOR Sicherheitstechnik")
         CreateNewUserKey("Software\SOLTEDOR Sicherheitstechnik", "ELSmobile")
         addReg("dir", dir)
@@ -165,6 +179,9 @@ Friend Module TestProgram
         Start()
         DLL_OpenDatabase(WorkingDir)
         DB_resetDBToDefault()
+        DB_SetVersion(69)
+        DLL_CloseDatabase()
+        DLL_OpenDatabase(WorkingDir)
         DEMO_MODE = PDA_PDAAUTHDONE() = 0
         PasswordOK = False
     End Sub
