@@ -25,23 +25,23 @@ Partial Class splashF
 		'LAB_Title
 		'
 		Me.LAB_Title.Font = New System.Drawing.Font("Arial", 12.0!, System.Drawing.FontStyle.Bold)
-		Me.LAB_Title.Location = New System.Drawing.Point(8, 16)
+		Me.LAB_Title.Location = New System.Drawing.Point(8, 12)
 		Me.LAB_Title.Name = "LAB_Title"
-		Me.LAB_Title.Size = New System.Drawing.Size(284, 44)
+		Me.LAB_Title.Size = New System.Drawing.Size(404, 48)
 		Me.LAB_Title.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
 		'
 		'LAB_Loading
 		'
 		Me.LAB_Loading.Font = New System.Drawing.Font("Arial", 9.0!)
-		Me.LAB_Loading.Location = New System.Drawing.Point(8, 72)
+		Me.LAB_Loading.Location = New System.Drawing.Point(8, 224)
 		Me.LAB_Loading.Name = "LAB_Loading"
-		Me.LAB_Loading.Size = New System.Drawing.Size(284, 24)
+		Me.LAB_Loading.Size = New System.Drawing.Size(404, 24)
 		Me.LAB_Loading.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
 		'
 		'splashF
 		'
 		Me.BackColor = System.Drawing.Color.White
-		Me.ClientSize = New System.Drawing.Size(300, 112)
+		Me.ClientSize = New System.Drawing.Size(420, 260)
 		Me.Controls.Add(Me.LAB_Title)
 		Me.Controls.Add(Me.LAB_Loading)
 		Me.FormBorderStyle = System.Windows.Forms.FormBorderStyle.None
