@@ -277,6 +277,7 @@ Friend Class editTimezonesF
 
         ' Set the cell font.
         dgvCellStyle2.Font = New Font("Verdana", 8, FontStyle.Regular)
+        dgvCellStyle2.ForeColor = GRD_Timezone.ForeColor
 
         GRD_Timezone.DefaultCellStyle = dgvCellStyle2
 
