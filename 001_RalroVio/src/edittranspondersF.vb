@@ -449,20 +449,17 @@ Friend Class edittranspondersF
         LST_NoAccess.Visible = False
 
 
-        i = 0
-
-        ' i only advances when the item stays, because RemoveAt shifts the following items down
-        ' one place. LST_Access is sorted, so added items land by name, not at the end.
-        Do While i < LST_NoAccess.Items.Count
+        ' The list is walked from its end: RemoveAt then leaves the items still to check, and
+        ' their selection (which Mono's ListBox does not shift), where they were. LST_Access is
+        ' sorted, so added items land by name, not at the end.
+        For i = LST_NoAccess.Items.Count - 1 To 0 Step -1
             If LST_NoAccess.GetSelected(i) = True Then
                 ' The item data carries the device slot from show_dev. The text is moved as is, so
                 ' no timezone suffix appears until the lists are reloaded after saving.
                 LST_Access.Items.Add(New Microsoft.VisualBasic.Compatibility.VB6.ListBoxItem(Compatibility.VB6.GetItemString(LST_NoAccess, i), Compatibility.VB6.GetItemData(LST_NoAccess, i)))
                 LST_NoAccess.Items.RemoveAt(i)
-            Else
-                i = i + 1
             End If
-        Loop
+        Next
 
         LST_Access.Visible = True
         LST_NoAccess.Visible = True
@@ -487,18 +484,14 @@ Friend Class edittranspondersF
         LST_Access.Visible = False
         LST_NoAccess.Visible = False
 
-        i = 0
-
         ' This uses the same removal pattern as BUT_Add_Click. Moved items keep their "[timezone]"
         ' suffix until the lists are reloaded.
-        Do While i < LST_Access.Items.Count
+        For i = LST_Access.Items.Count - 1 To 0 Step -1
             If LST_Access.GetSelected(i) = True Then
                 LST_NoAccess.Items.Add(New Microsoft.VisualBasic.Compatibility.VB6.ListBoxItem(Compatibility.VB6.GetItemString(LST_Access, i), Compatibility.VB6.GetItemData(LST_Access, i)))
                 LST_Access.Items.RemoveAt(i)
-            Else
-                i = i + 1
             End If
-        Loop
+        Next
 
         LST_Access.Visible = True
         LST_NoAccess.Visible = True

@@ -1133,6 +1133,8 @@ Friend Class eventsF
 
 		EventList.Items.Clear()
 		DeviceTree.Nodes.Clear()
+		' Mono's TreeView keeps a cleared node as SelectedNode; a click or Del would act on it.
+		DeviceTree.SelectedNode = Nothing
 
 		For i = 0 To COUNT_TYPES - 1 'create list of all possible ELS-Leuchten
 
