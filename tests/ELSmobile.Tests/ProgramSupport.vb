@@ -63,6 +63,8 @@ Friend Class Dialogs
     Private WithEvents Tick As New System.Windows.Forms.Timer With {.Interval = 100}
     Private ReadOnly Steps As New Queue(Of Action(Of Form))
     Private Pending As Boolean
+    Private ReadOnly Busy As New HashSet(Of Form)
+    Private Seen As Form
     Private IdleTicks As Integer
     Public ReadOnly Messages As New List(Of String)
     Public ReadOnly LeftOpen As New List(Of String)
@@ -110,6 +112,10 @@ Friend Class Dialogs
             If f.Modal AndAlso f.Visible Then top = f
         Next
         If top Is Nothing Then IdleTicks = 0 : Exit Sub
+        ' A window whose step still runs (e.g. in a DoEvents before the dialog it opens) waits.
+        If Busy.Contains(top) Then Exit Sub
+        ' A window newly on top is left one tick, so that its Shown handlers have run.
+        If top IsNot Seen Then Seen = top : Exit Sub
         If Steps.Count = 0 Then
             IdleTicks += 1
             If IdleTicks < 50 Then Exit Sub
@@ -126,7 +132,14 @@ Friend Class Dialogs
         ' gets its own answers.
         top.BeginInvoke(New Action(Sub()
                                        Pending = False
-                                       act(top)
+                                       Busy.Add(top)
+                                       Try
+                                           act(top)
+                                       Catch ex As Exception
+                                           LeftOpen.Add(top.Text & " (the step failed: " & ex.Message & ")")
+                                       Finally
+                                           Busy.Remove(top)
+                                       End Try
                                    End Sub))
     End Sub
 
