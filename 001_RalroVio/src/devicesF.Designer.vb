@@ -312,6 +312,7 @@ Partial Class devicesF
         Me.BackColor = System.Drawing.Color.White
         Me.CancelButton = Me.btnBack
         Me.ClientSize = New System.Drawing.Size(342, 453)
+        Me.Controls.Add(Me.txtDevCnt)
         Me.Controls.Add(Me.Panel4)
         Me.Controls.Add(Me.Panel9)
         Me.Controls.Add(Me.Panel8)
@@ -319,7 +320,6 @@ Partial Class devicesF
         Me.Controls.Add(Me.Panel6)
         Me.Controls.Add(Me.panelVerlauf)
         Me.Controls.Add(Me.Panel2)
-        Me.Controls.Add(Me.txtDevCnt)
         Me.Cursor = System.Windows.Forms.Cursors.Default
         Me.ForeColor = System.Drawing.SystemColors.WindowText
         Me.Location = New System.Drawing.Point(4, 23)

@@ -352,18 +352,15 @@ Partial Friend Class editDevicesF
         MousePointer = 11
 		LST_Access.Visible = False
 		LST_NoAccess.Visible = False
-		j = 0
-		' j advances only when an item stays; RemoveAt shifts the following items down, so the
-		' same index is checked again.
-		While j < LST_NoAccess.Items.Count
+		' The list is walked from its end: RemoveAt then leaves the items still to check, and
+		' their selection (which Mono's ListBox does not shift), where they were.
+		For j = LST_NoAccess.Items.Count - 1 To 0 Step -1
 			If LST_NoAccess.GetSelected(j) = True Then
                 ' The moved entry keeps both its text and its item data.
                 LST_Access.Items.Add(New Microsoft.VisualBasic.Compatibility.VB6.ListBoxItem(Microsoft.VisualBasic.Compatibility.VB6.GetItemString(LST_NoAccess, j), Microsoft.VisualBasic.Compatibility.VB6.GetItemData(LST_NoAccess, j)))
                 LST_NoAccess.Items.RemoveAt(j)
-            Else
-                j = j + 1
             End If
-        End While
+        Next
 		LST_Access.Visible = True
 		LST_NoAccess.Visible = True
         ' The labels show the current number of entries in each list.
@@ -382,16 +379,13 @@ Partial Friend Class editDevicesF
         MousePointer = 11
 		LST_Access.Visible = False
 		LST_NoAccess.Visible = False
-		j = 0
 		' Same move loop as BUT_Add_Click, in the other direction.
-		While j < LST_Access.Items.Count
+		For j = LST_Access.Items.Count - 1 To 0 Step -1
 			If LST_Access.GetSelected(j) = True Then
                 LST_NoAccess.Items.Add(New Microsoft.VisualBasic.Compatibility.VB6.ListBoxItem(Microsoft.VisualBasic.Compatibility.VB6.GetItemString(LST_Access, j), Microsoft.VisualBasic.Compatibility.VB6.GetItemData(LST_Access, j)))
                 LST_Access.Items.RemoveAt(j)
-            Else
-                j = j + 1
             End If
-        End While
+        Next
 		LST_Access.Visible = True
 		LST_NoAccess.Visible = True
         LAB_Access.Text = t(178) & " (" & CStr(LST_Access.Items.Count) & ")"
