@@ -55,7 +55,7 @@ End Module
 
 ''' <summary>
 ''' Answers the modal dialogs that the program opens, in order, as a user would: each step acts
-''' on the newest open modal window. The texts of the message boxes seen are kept. A window left
+''' on the newest open modal window, once it is of the kind the step is for. The texts of the message boxes seen are kept. A window left
 ''' open when no step is left is cancelled after a while, and Dispose reports it.
 ''' </summary>
 Friend Class Dialogs
@@ -68,6 +68,13 @@ Friend Class Dialogs
     Private IdleTicks As Integer
     Public ReadOnly Messages As New List(Of String)
     Public ReadOnly LeftOpen As New List(Of String)
+    ' The kind of window each step is for; a step without one acts on any.
+    Private Shared ReadOnly Kinds As New Runtime.CompilerServices.ConditionalWeakTable(Of Action(Of Form), Func(Of Form, Boolean))
+
+    Private Shared Function Kind(ByVal act As Action(Of Form), ByVal isFor As Func(Of Form, Boolean)) As Action(Of Form)
+        Kinds.Add(act, isFor)
+        Return act
+    End Function
 
     Public Sub New(ParamArray steps() As Action(Of Form))
         For Each s In steps
@@ -78,25 +85,25 @@ Friend Class Dialogs
 
     ''' <summary>Answers a message box.</summary>
     Public Shared Function Answer(ByVal result As MsgBoxResult) As Action(Of Form)
-        Return Sub(f)
-                   f.DialogResult = CType(result, DialogResult)
-                   f.Close()
-               End Sub
+        Return Kind(Sub(f)
+                        f.DialogResult = CType(result, DialogResult)
+                        f.Close()
+                    End Sub, Function(f) f.GetType().Name = "MessageBoxForm")
     End Function
 
     ''' <summary>Types into an input box and presses OK (Nothing presses Cancel).</summary>
     Public Shared Function Input(ByVal text As String) As Action(Of Form)
-        Return Sub(f)
-                   Dim box = f.Controls.OfType(Of TextBox)().First()
-                   If text Is Nothing Then f.CancelButton.PerformClick() : Return
-                   box.Text = text
-                   f.AcceptButton.PerformClick()
-               End Sub
+        Return Kind(Sub(f)
+                        Dim box = f.Controls.OfType(Of TextBox)().First()
+                        If text Is Nothing Then f.CancelButton.PerformClick() : Return
+                        box.Text = text
+                        f.AcceptButton.PerformClick()
+                    End Sub, Function(f) f.GetType() Is GetType(Form) AndAlso f.Controls.OfType(Of TextBox)().Any())
     End Function
 
     ''' <summary>Acts on the program's own dialog, which must be of type T.</summary>
     Public Shared Function [On](Of T As Form)(ByVal act As Action(Of T)) As Action(Of Form)
-        Return Sub(f) act(DirectCast(f, T))
+        Return Kind(Sub(f) act(DirectCast(f, T)), Function(f) TypeOf f Is T)
     End Function
 
     Public ReadOnly Property Done As Boolean
@@ -116,7 +123,8 @@ Friend Class Dialogs
         If Busy.Contains(top) Then Exit Sub
         ' A window newly on top is left one tick, so that its Shown handlers have run.
         If top IsNot Seen Then Seen = top : Exit Sub
-        If Steps.Count = 0 Then
+        Dim isFor As Func(Of Form, Boolean) = Nothing
+        If Steps.Count = 0 OrElse (Kinds.TryGetValue(Steps.Peek(), isFor) AndAlso Not isFor(top)) Then
             IdleTicks += 1
             If IdleTicks < 50 Then Exit Sub
             LeftOpen.Add(top.Text)
@@ -127,6 +135,7 @@ Friend Class Dialogs
         Dim text = TryCast(top.GetType().GetField("msgbox_text", BindingFlags.Instance Or BindingFlags.NonPublic)?.GetValue(top), String)
         If text IsNot Nothing Then Messages.Add(text)
         Dim act = Steps.Dequeue()
+        IdleTicks = 0
         Pending = True
         ' The step runs from the message loop, not inside this tick, so that a dialog it opens
         ' gets its own answers.
