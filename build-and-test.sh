@@ -8,5 +8,5 @@ dotnet build ELSmobile.sln -c Release -nologo -v q
 
 PACKAGES="$(dotnet nuget locals global-packages --list | sed 's/^global-packages: *//')"
 # The tests keep their settings in a registry of their own: Mono's lies under $HOME.
-HOME="$(mktemp -d)" MONO_IOMAP=all mono "${PACKAGES%/}/xunit.runner.console/2.9.3/tools/net48/xunit.console.exe" \
+HOME="$(mktemp -d)" MONO_IOMAP=all timeout 1800 mono "${PACKAGES%/}/xunit.runner.console/2.9.3/tools/net48/xunit.console.exe" \
   tests/ELSmobile.Tests/bin/Release/net48/ELSmobile.Tests.dll -nologo -noshadow
