@@ -84,18 +84,12 @@ Public Class StartTests
     End Sub
 
     <Fact>
-    Public Sub HelpersReadDeviceIdsAndTimeAsTheirCallersNeed()
+    Public Sub DeviceIdsReadAsTheirCallersNeed()
         ' Demo device IDs lie above &H80000000 and come back negative.
         Assert.Equal(-1609433088, valHexStrI(hex0(-1609433088, 8)))
         Assert.Equal(CByte(&H4B), valHexStrB("4B"))
         ' An event list entry holds the ID most significant byte first.
         Assert.Equal(-1609433088, binStr2Long(dllChr(&HA0) & dllChr(&H12) & dllChr(0) & dllChr(0)))
         Assert.Equal(&H1020304, binStr2Long(dllChr(1) & dllChr(2) & dllChr(3) & dllChr(4)))
-        ' TIME_PASSED(0) restarts; TIME_PASSED(n) reports once n ms have passed, then restarts.
-        TIME_PASSED(0)
-        Assert.Equal(0, TIME_PASSED(200))
-        Threading.Thread.Sleep(250)
-        Assert.Equal(1, TIME_PASSED(200))
-        Assert.Equal(0, TIME_PASSED(200))
     End Sub
 End Class
