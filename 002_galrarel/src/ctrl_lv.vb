@@ -73,7 +73,7 @@ Public Class ctrl_lv
         Dim xItem As ListViewItem = Nothing
         Do
             ' Deselecting an item removes it from SelectedItems, so index 0 always holds the next
-            ' item to clear. The count is read again from the native control on each pass.
+            ' item to clear. The count is read again on each pass.
             If SelectCount < 1 Then
                 If xItem IsNot Nothing Then
                     xItem = Nothing
@@ -116,7 +116,8 @@ Public Class ctrl_lv
 
     Public ReadOnly Property PageCount() As Integer
         Get
-            Return ConstsAndFunctions.SendMessage0(Handle.ToInt32, 4136, 0, 0) 'LVM_GETCOUNTPERPAGE
+            If TopItem Is Nothing Then Return 0 ' the rows that fit the client area below the top row's top
+            Return (ClientSize.Height - TopItem.Bounds.Top) \ TopItem.Bounds.Height
         End Get
     End Property
 
@@ -272,7 +273,7 @@ Public Class ctrl_lv
 
     Public ReadOnly Property SelectCount() As Integer
         Get
-            Return ConstsAndFunctions.SendMessage0(Handle.ToInt32, 4146, 0, 0) 'LVM_GETSELECTEDCOUNT
+            Return SelectedItems.Count
         End Get
     End Property
 

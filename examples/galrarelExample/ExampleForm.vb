@@ -1,6 +1,7 @@
 ' A short example of galrarel's ctrl_lv and ctrl_tv, which other programs may use:
 ' a list of doors that sorts by the clicked column (click again to turn the order round)
-' and a tree whose nodes are sorted with NodeSorted.
+' and a tree whose nodes are sorted with NodeSorted. Selecting doors (Ctrl+click for more) puts the
+' first three into the title, with SelectedItemsString.
 Public Class ExampleForm
     Inherits Form
 
@@ -24,6 +25,8 @@ Public Class ExampleForm
         For Each row In {"Front door|12|Office hours", "Store|3|Always", "Server room|100|Nights", "Gate|7|Office hours"}
             lv.Items.Add(New ListViewItem(row.Split("|"c)))
         Next
+
+        AddHandler lv.ClickX, Sub() Text = "Selected: " & lv.SelectedItemsString(3, ";")
 
         Controls.Add(tv) ' the filling control goes first, so it takes what the list leaves
         Controls.Add(lv)

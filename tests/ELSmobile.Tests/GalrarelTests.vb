@@ -202,6 +202,24 @@ Public Class GalrarelTests
         Assert.Equal("100,10,9", lv.Col(1))
     End Sub
 
+    ' ctrl_lv: the selected rows are counted and listed, at most as many as asked, and UnSelectAll
+    ' clears them.
+    <Fact>
+    Sub Lv_SelectionIsCountedListedAndCleared()
+        Using f As New Form, lv As New galrarel.ctrl_lv With {.MultiSelect = True}
+            lv.Columns.Add("Door")
+            For Each r In {"Front", "Store", "Gate", "Yard"}
+                lv.Items.Add(r).Selected = r <> "Store"
+            Next
+            f.Controls.Add(lv)
+            f.Show()
+            Assert.Equal(3, lv.SelectCount)
+            Assert.Equal("Front; Gate; ...", lv.SelectedItemsString(2, ";"))
+            lv.UnSelectAll()
+            Assert.Equal({0, 0}, {lv.SelectCount, lv.SelectedIndices.Count})
+        End Using
+    End Sub
+
     ' ctrl_tv.NodeSorted sorts the children of that node only, in the given order, ignoring case,
     ' numbers by value.
     <Fact>
