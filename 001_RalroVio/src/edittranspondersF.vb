@@ -125,6 +125,8 @@ Friend Class edittranspondersF
     ' ################################## back button
     '
     Private Sub BUT_Back_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles btnBack.Click
+        ' Already left: Mono raises FormClosing, which runs this handler, before the button's Click.
+        If Not FormShown Then Exit Sub
         '
         ' ---- nicht gespeicherte Änderungen?
         '

@@ -100,9 +100,11 @@ Public Class TransponderEventTests
                 e.DTP_from.Value = New Date(2024, 3, 1, 8, 3, 0)
                 e.DTP_to.Value = New Date(2025, 6, 30, 17, 47, 0)
                 e.BUT_Save.PerformClick()
+                ' Back with an unsaved change asks once; No keeps what was saved.
+                e.TXT_Firstname.Text = "Pat"
                 e.btnBack.PerformClick()
-            End Sub), Dialogs.Answer(MsgBoxResult.Ok))
-            Assert.Equal({t(507) & vbCrLf & t(41) & " 01.03.2024 08:10" & vbCrLf & t(42) & " 30.06.2025 17:45"}, msgs)
+            End Sub), Dialogs.Answer(MsgBoxResult.Ok), Dialogs.Answer(MsgBoxResult.No))
+            Assert.Equal({t(507) & vbCrLf & t(41) & " 01.03.2024 08:10" & vbCrLf & t(42) & " 30.06.2025 17:45", t(188)}, msgs)
             Assert.Equal("Pan-Ng, Petra", Program.transpondersF.lvTransponders.Items(0).SubItems(1).Text)
             Dim trd = ELS_DBfindTransponderID(1, 1), typ As Byte, id As Integer, last = New String(dllChr(0), 21), first = last, data = last
             ELS_DBgetTransponder(trd, typ, id, last, first, data)
