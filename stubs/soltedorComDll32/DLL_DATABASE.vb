@@ -10,6 +10,9 @@
 ' configuration, flags, links), the used transponder slots (slot, type, id, names, data), timezones,
 ' holidays, vacations (key, record) and the events of each device (type, id, records).
 '
+' The SPS program library (ELS_getSPSinfo) is vendor data that can't be had: spsLib below is this
+' stand-in's own example data, one program for each device family.
+'
 ' Event record (10 characters, one per byte): 1 code; 2-5 date and time MSB first, year (0-63, 20yy) in
 ' the top 6 bits, then month 4, day 5, hour 5, minute 6, second 6 bits; 6 transponder type (255 = none);
 ' 7-10 number MSB first. ELS_DBwriteEvents and ELS_DBwriteProtectorEvents keep each 10-character record
@@ -18,6 +21,17 @@ Partial Public Module DLL_DECLARES
 
     Private Const MAGIC As String = "DLL_DECLARES stand-in database 1"
     Private Const NDEV As Integer = 200, NTRD As Integer = 3000
+
+    ' The stand-in's own example data, not the vendor's SPS programs. A program: its number (1-32), the
+    ' family ELS_getSPSinfo answers (1 ELS-P, 2/3/4 AccessManager V1/V2/V3), its name (up to 32
+    ' characters), the flags of time 1-4 and the timezone (0 = not used; for an AccessManager time
+    ' 1 = whole seconds, 2 = tenths; an ELS-P keeps every time in tenths) and the labels of time 1-4
+    ' (up to 20 characters).
+    Private ReadOnly spsLib As Object()() = {
+        New Object() {1, 1, "Door release with alarm horn", New Byte() {1, 1, 1, 1, 1}, New String() {"Release time", "Pulse pause", "Open time limit", "Horn time"}},
+        New Object() {2, 2, "Access relay, single pulse", New Byte() {2, 0, 0, 0, 0}, New String() {"Relay time", "", "", ""}},
+        New Object() {3, 3, "Access relay with door monitor", New Byte() {2, 0, 1, 0, 1}, New String() {"Relay time", "", "Alarm delay", ""}},
+        New Object() {4, 4, "Access relay, pulse series", New Byte() {2, 2, 1, 0, 1}, New String() {"Pulse time", "Pulse pause", "Series length", ""}}}
 
     Private Class Dev
         Public Typ As Byte, Id As Integer, Name As String, Data As String, Flags As Integer
@@ -291,9 +305,14 @@ Partial Public Module DLL_DECLARES
         If d IsNot Nothing Then d.Sps = {spsNo, st1, st2, st3, st4, tzSt, v1H, v1L, v2H, v2L, v3H, v3L, v4H, v4L, tzOfs, tzVal}
     End Sub
 
-    ' The SPS program library is vendor data this program never writes: there is none.
+    ' Answers from spsLib; 0 where there is no program. Name and labels come fixed-length.
     Public Function ELS_getSPSinfo(ByVal spsNo As Byte, ByRef name As String, ByRef st1 As Byte, ByRef st2 As Byte, ByRef st3 As Byte, ByRef st4 As Byte, ByRef tzSt As Byte, ByRef p1 As String, ByRef p2 As String, ByRef p3 As String, ByRef p4 As String) As Integer
-        Return 0
+        Dim p = spsLib.FirstOrDefault(Function(x) x(0) = spsNo)
+        If p Is Nothing Then Return 0
+        Dim f As Byte() = p(3), l As String() = p(4)
+        name = Txt(Fit(p(2), 32)) : st1 = f(0) : st2 = f(1) : st3 = f(2) : st4 = f(3) : tzSt = f(4)
+        p1 = Txt(Fit(l(0), 20)) : p2 = Txt(Fit(l(1), 20)) : p3 = Txt(Fit(l(2), 20)) : p4 = Txt(Fit(l(3), 20))
+        Return p(1)
     End Function
 
     Public Function ELS_readSPS(ByVal spsNo As Byte, ByRef buf As String) As Integer

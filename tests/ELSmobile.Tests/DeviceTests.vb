@@ -222,14 +222,18 @@ Public Class DeviceTests
     End Sub
 
     <Fact>
-    Public Sub TimeParametersAreCappedAndSavedIntoTheSpsConfiguration()
+    Public Sub ChosenSpsProgramOffersItsTimeParametersWhichAreCappedSavedAndShownAgain()
         UI.Run(Sub()
             TestProgram.DemoDatabase()
             Dim s = Slot(21), seen As New List(Of String), b(15) As Byte
-            ' As a read-in stores it: program 3, all five parameters in use, parameter 1 = 300 (30 s).
-            ELS_writeSPSconfig(s, 3, 1, 1, 1, 1, 1, 1, 44, 0, 0, 0, 0, 0, 0, 0, 7)
+            ' The program number and name, then the labels and values of the time fields ("-": not in use).
+            Dim shown = Function(f As editDevicesF) f.TXT_SpsConfigNum.Text & " " & RTrim(f.CMB_SpsSelect.Text) & ": " & String.Join(",", New Control() {
+                f.LAB_TimeParameter1, f.TXT_TimeParameter1, f.LAB_TimeParameter2, f.TXT_TimeParameter2, f.LAB_TimeParameter3,
+                f.TXT_TimeParameter3, f.LAB_TimeParameter4, f.TXT_TimeParameter4, f.TXT_TimeParameter5}.Select(Function(c) c.Text))
             Devices(Edit(s, Sub(f)
-                seen.Add(f.TXT_TimeParameter1.Text & "," & f.TXT_TimeParameter5.Text & "," & f.TXT_TimeParameter1.Enabled)
+                seen.Add(String.Join(",", f.CMB_SpsSelect.Items.Cast(Of Object).Select(Function(i) RTrim(i.ToString()))) & "," & f.TXT_TimeParameter1.Text)
+                f.CMB_SpsSelect.SelectedIndex = 1
+                seen.Add(shown(f))
                 For Each p In {1, 4, 5}
                     f.Controls.Find("TXT_TimeParameter" & p, True)(0).Text = "1500"
                     Raise(f, "TXT_TimeParameter" & p & "_Leave", f, EventArgs.Empty)
@@ -238,11 +242,16 @@ Public Class DeviceTests
                 f.TXT_TimeParameter1.Text = "25" : f.TXT_TimeParameter2.Text = "3"
                 f.BUT_Save.PerformClick()
                 f.btnBack.PerformClick()
-            End Sub).Append(Back))
-            Assert.Equal({"30,7,True", "999,999,31"}, seen)
+            End Sub).Concat(Edit(s, Sub(f)
+                seen.Add(shown(f))
+                f.btnBack.PerformClick()
+            End Sub)).Append(Back))
+            Assert.Equal({"-,Door release with alarm horn,-",
+                          "1 Door release with alarm horn: Release time,0,Pulse pause,0,Open time limit,0,Horn time,0,0", "999,999,31",
+                          "1 Door release with alarm horn: Release time,25,Pulse pause,3,Open time limit,0,Horn time,0,31"}, seen)
             ELS_readSPSconfig(s, b(0), b(1), b(2), b(3), b(4), b(5), b(6), b(7), b(8), b(9), b(10), b(11), b(12), b(13), b(14), b(15))
-            ' Parameters 1 and 2 in tenths of a second (250 = 0,250; 30 = 0,30); timezone 31.
-            Assert.Equal("3,1,1,1,1,1,0,250,0,30,0,0,0,0,0,31", String.Join(",", b))
+            ' Program 1 with its five flags; parameters 1 and 2 in tenths of a second (250 = 0,250; 30 = 0,30); timezone 31.
+            Assert.Equal("1,1,1,1,1,1,0,250,0,30,0,0,0,0,0,31", String.Join(",", b))
         End Sub)
     End Sub
 
