@@ -186,6 +186,7 @@ cleanExit:
         MousePointer = 0
         serviceF.ShowDialog()
         Pause(50)
+        serviceF.Dispose()
         ' Toggling TopMost brings this form back to the front once the service dialog has closed.
         Me.TopMost = True
         Pause(50)
@@ -719,6 +720,7 @@ skipIt:
                 MousePointer = 0
                 lDlgResult = editDevicesF.ShowDialog()
                 Pause(50)
+                editDevicesF.Dispose()
                 ' The list is reloaded only when the edit dialog ends with OK.
                 If lDlgResult = System.Windows.Forms.DialogResult.OK Then
                     show_Devices()
@@ -754,6 +756,7 @@ skipIt:
                 eventsF.show_Evt(lFType, lFVers, lFNm)
                 MousePointer = 0
                 eventsF.ShowDialog()
+                eventsF.Dispose()
         End Select
     End Sub
 
@@ -1012,6 +1015,7 @@ skipIt:
             MousePointer = 0
             lDlgResult = editDevicesF.ShowDialog()
             Pause(50)
+            editDevicesF.Dispose()
             show_Devices()
         Else
             show_Devices()
@@ -1230,6 +1234,7 @@ skipIt:
             MousePointer = 0
             lDlgResult = editDevicesF.ShowDialog()
             Pause(50)
+            editDevicesF.Dispose()
             show_Devices()
         Else
             show_Devices()
@@ -1429,6 +1434,7 @@ skipIt:
             MousePointer = 0
             lDlgResult = editDevicesF.ShowDialog()
             Pause(50)
+            editDevicesF.Dispose()
             show_Devices()
         Else
             show_Devices()

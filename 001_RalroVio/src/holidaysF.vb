@@ -110,6 +110,7 @@ Friend Class holidaysF
         editholidaysF.set_date(CByte(LST_Holidays.SelectedIndices.Item(0)))
 
         editholidaysF.ShowDialog()
+        editholidaysF.Dispose()
 
         ' Reloads after the editor closes, whatever its result.
         show_holidays()

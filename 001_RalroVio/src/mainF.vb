@@ -97,6 +97,7 @@ Public Class mainF
             '---
             managementF.LoadForm() : MousePointer = 0
             managementF.ShowDialog() : Pause(50)
+            managementF.Dispose()
             ' If the dialog asked for unloading, the application ends here without the exit
             ' question and without rebuilding the list.
             If Unloading Then
@@ -118,6 +119,7 @@ Public Class mainF
         '---
         infoF.LoadForm() : MousePointer = 0
         infoF.ShowDialog() : Pause(50)
+        infoF.Dispose()
         TopMost = True : Pause(50) : TopMost = False 'Ensure that mainF will be shown on top
         '---
     End Sub
@@ -462,6 +464,7 @@ Error_Routine:
         MousePointer = 11 : Pause(200)
         obgconfigF.LoadForm() : MousePointer = 0
         obgconfigF.ShowDialog() : Pause(50)
+        obgconfigF.Dispose()
         PIC_OneButtonGo.Image = PIC_OneButtonGo2.InitialImage
         TopMost = True : Pause(50) : TopMost = False 'Ensure that mainF will be shown on top
     End Sub
@@ -519,6 +522,7 @@ Error_Routine:
         End If
         pcclientF.LoadForm() : MousePointer = 0
         pcclientF.ShowDialog() : Pause(50)
+        pcclientF.Dispose()
         ' The pending jobs are listed again after the dialog closes.
         show_ToDo()
         PIC_PcConnection.Image = PIC_PcConnection2.InitialImage

@@ -140,39 +140,48 @@ Friend Class managementF
                 timezonesF.Loadform()
                 MousePointer = 0
                 timezonesF.ShowDialog()
+                timezonesF.Dispose()
             Case 1 'Vacations
                 vacationsF.LoadForm()
                 MousePointer = 0
                 vacationsF.ShowDialog()
+                vacationsF.Dispose()
             Case 2 'Holidays
                 holidaysF.LoadForm()
                 MousePointer = 0
                 holidaysF.ShowDialog()
+                holidaysF.Dispose()
             Case 3 'Devices
                 devicesF.LoadForm()
                 MousePointer = 0
                 devicesF.ShowDialog()
+                devicesF.Dispose()
             Case 4 'transponders
                 MousePointer = 0
                 transpondersF.ShowDialog()
+                transpondersF.Dispose()
             Case 5 'Events
                 eventsF.LoadForm()
                 eventsF.SET_EVT_NeedsUpdate(True)
                 eventsF.Tag = "dev"
                 MousePointer = 0
                 eventsF.ShowDialog()
+                eventsF.Dispose()
             Case 6 'Users
                 userF.LoadForm()
                 MousePointer = 0
                 userF.ShowDialog()
+                userF.Dispose()
             Case 7 'System_data
                 systemF.LoadForm()
                 MousePointer = 0
                 systemF.ShowDialog()
+                systemF.Dispose()
             Case 8 ' Config
                 configF.LoadForm()
                 MousePointer = 0
                 configF.ShowDialog()
+                configF.Dispose()
             Case Else
                 MousePointer = 0
         End Select

@@ -369,6 +369,7 @@ Friend Class obgconfigF
         Dim i As System.Windows.Forms.DialogResult = onebuttongoF.ShowDialog
         'OK oder Cancel
         Pause(50)
+        onebuttongoF.Dispose()
 
         If i = System.Windows.Forms.DialogResult.OK Then
             ' Setting DialogResult on this modal form closes it, so the button image is not

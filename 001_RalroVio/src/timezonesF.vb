@@ -126,6 +126,7 @@ Friend Class timezonesF
 		If editTimezonesF.ShowDialog() = Windows.Forms.DialogResult.OK Then
 			show_timezones()
 		End If
+		editTimezonesF.Dispose()
 		
 		' Raising TopMost and dropping it again brings this form back to the front after the
 		' editor closes.

@@ -506,6 +506,7 @@ Friend Class transpondersF
                 edittranspondersF.set_trdID2edit(trdType, trdNum)
                 ret = edittranspondersF.ShowDialog()
                 Call Pause(50)
+                edittranspondersF.Dispose()
                 Call show_Transponders()
             Else
                 Call show_Transponders()
@@ -518,6 +519,7 @@ Friend Class transpondersF
                 ret2 = edittranspondersF.ShowDialog()
 
                 Call Pause(50)
+                edittranspondersF.Dispose()
 
                 ' For a key already present the list reloads only when the edit dialog returns OK;
                 ' a new key reloads in every case.
@@ -601,6 +603,7 @@ Friend Class transpondersF
                     edittranspondersF.set_trdID2edit(trdType, trdID)
                     Dim ret As System.Windows.Forms.DialogResult = edittranspondersF.ShowDialog
                     Call Pause(50)
+                    edittranspondersF.Dispose()
                     If ret = System.Windows.Forms.DialogResult.OK = True Then
                         Call show_Transponders()
                     End If

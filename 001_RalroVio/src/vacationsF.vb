@@ -117,6 +117,7 @@ Friend Class vacationsF
         ' The selected index is a slot from 0 to 14, so it fits in a Byte.
         editvacationsF.set_date(CByte(LST_Vacations.SelectedIndices(0)))
         editvacationsF.ShowDialog()
+        editvacationsF.Dispose()
         ' Re-read so changes made in the edit dialog appear.
         show_vacations()
     End Sub

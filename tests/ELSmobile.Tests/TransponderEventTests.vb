@@ -38,11 +38,13 @@ Public Class TransponderEventTests
         Raise(f, "TIM_MenuAction_Tick", f.TIM_MenuAction, EventArgs.Empty)
     End Sub
 
-    ' A double-click on a transponder opens its edit dialog; Back once that has closed.
-    Private Shared Function Edit(key As String) As Action(Of Form)
+    ' A double-click on a transponder opens its edit dialog; once that has closed, seen reads the
+    ' list, then Back.
+    Private Shared Function Edit(key As String, Optional seen As Action(Of transpondersF) = Nothing) As Action(Of Form)
         Return Dialogs.On(Of transpondersF)(Sub(f)
             Choose(f, key)
             Raise(f, "lvTransponders_DoubleClick", f.lvTransponders, EventArgs.Empty)
+            seen?.Invoke(f)
             f.BUT_Back.PerformClick()
         End Sub)
     End Function
@@ -91,7 +93,8 @@ Public Class TransponderEventTests
     Public Sub EditingSavesTheNamesTheRoundedValidityAndTheNewAccess()
         UI.Run(Sub()
             TestProgram.DemoDatabase()
-            Dim msgs = Manage(Menu(4), Edit("01.00000001"), Dialogs.On(Of edittranspondersF)(Sub(e)
+            Dim shown As String = Nothing
+            Dim msgs = Manage(Menu(4), Edit("01.00000001", Sub(f) shown = f.lvTransponders.Items(0).SubItems(1).Text), Dialogs.On(Of edittranspondersF)(Sub(e)
                 e.TXT_Firstname.Text = "Petra"
                 e.TXT_Lastname.Text = "Pan-Ng"
                 ' Two devices apart in the sorted list.
@@ -105,7 +108,7 @@ Public Class TransponderEventTests
                 e.btnBack.PerformClick()
             End Sub), Dialogs.Answer(MsgBoxResult.Ok), Dialogs.Answer(MsgBoxResult.No))
             Assert.Equal({t(507) & vbCrLf & t(41) & " 01.03.2024 08:10" & vbCrLf & t(42) & " 30.06.2025 17:45", t(188)}, msgs)
-            Assert.Equal("Pan-Ng, Petra", Program.transpondersF.lvTransponders.Items(0).SubItems(1).Text)
+            Assert.Equal("Pan-Ng, Petra", shown)
             Dim trd = ELS_DBfindTransponderID(1, 1), typ As Byte, id As Integer, last = New String(dllChr(0), 21), first = last, data = last
             ELS_DBgetTransponder(trd, typ, id, last, first, data)
             Assert.Equal("Pan-Ng Petra 1 3 24 8 10 30 6 25 17 45", RTrim(last) & " " & RTrim(first) & " " & String.Join(" ", Enumerable.Range(1, 10).Select(Function(i) dllMID(data, i))))
