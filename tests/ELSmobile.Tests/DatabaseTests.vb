@@ -10,12 +10,6 @@ Public Class DatabaseTests
         Return dllChr(code) & dllChr(t >> 24) & dllChr(t >> 16) & dllChr(t >> 8) & dllChr(t) & dllChr(typ) & dllChr(num >> 24) & dllChr(num >> 16) & dllChr(num >> 8) & dllChr(num)
     End Function
 
-    ' A 21-character device state as the program builds it, with the given bytes from position 1.
-    Private Shared Function State(ParamArray b() As Integer) As String
-        State = New String(dllChr(0), 21)
-        For i = 0 To b.Length - 1 : dllSetMID(State, i + 1, b(i)) : Next
-    End Function
-
     <Fact>
     Public Sub DemoDataHoldsTwelveDevicesSevenTranspondersAndTheCheckDeletesOnlyUnknownTypes()
         UI.Run(Sub()
@@ -28,8 +22,9 @@ Public Class DatabaseTests
                        Assert.True(Check_Database())
                        Assert.Empty(d.Messages)
                    End Using
-                   ELS_DBsetELSdevice(ELS_DBnewDevice(99, 5), 99, 5, "Odd" & Space(40), State())
-                   ELS_DBsetTransponder(ELS_DBnewTransponder(77, 6), 77, 6, "Odd" & Space(20), Space(20), State())
+                   Dim blank = New String(dllChr(0), 21) ' a device or transponder state as the program builds it
+                   ELS_DBsetELSdevice(ELS_DBnewDevice(99, 5), 99, 5, "Odd" & Space(40), blank)
+                   ELS_DBsetTransponder(ELS_DBnewTransponder(77, 6), 77, 6, "Odd" & Space(20), Space(20), blank)
                    ELS_DBwriteEvents(98, 7, 0, Ev(1, 1, 1, 24, 0, 0, 0, 255, 0), 0)
                    Using d As New Dialogs(Dialogs.Answer(MsgBoxResult.No))
                        Assert.False(Check_Database())
