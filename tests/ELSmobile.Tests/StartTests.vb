@@ -68,11 +68,10 @@ Public Class StartTests
                    TestProgram.EmptyDatabase()
                    Dim devType As Byte = 7, devNum As Integer = 9, status = Program.statusF
                    ' The user presses Stop once the status window shows during the search.
-                   Using press As New Timer With {.Interval = 10}
-                       AddHandler press.Tick, Sub() If status.Visible Then press.Stop() : status.BUT_Stop.PerformClick()
-                       press.Start()
-                       Assert.False(seek_Device(devType, devNum, True))
-                   End Using
+                   Dim press As EventHandler = Sub() If status.Visible Then status.BUT_Stop.PerformClick()
+                   AddHandler status.VisibleChanged, press
+                   Assert.False(seek_Device(devType, devNum, True))
+                   RemoveHandler status.VisibleChanged, press
                    Assert.True(status.StopRequested)
                    Assert.False(status.Visible)
                    ' An abort leaves the outputs as they were; a search that finds nothing clears them.
