@@ -119,8 +119,8 @@ Module API_DECLARES
     ''' Stop a sound that is being played using Player Control.
     ''' </summary>
     Public Sub StopPlayingSound()
-        ' When SOUND is off this returns early too, so a loop started earlier is not stopped.
-        If SOUND = False Then
+        ' When SOUND is off this still stops a loop started earlier.
+        If SOUND = False AndAlso Player Is Nothing Then
             Exit Sub
         End If
 
