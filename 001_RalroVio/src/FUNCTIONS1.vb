@@ -30,12 +30,16 @@ Module FUNCTIONS1
     End Property
 
     Public Sub Pause(ByVal msec As Integer)
+        Dim savedStart As Integer = ab
+        Dim savedMsec As Integer = aa
         Call PauseTimer(msec, TIMER_START)
         ' DoEvents keeps the UI responsive during the busy wait. The start time lives in module
-        ' fields, so a Pause called from an event handler restarts it for the outer Pause too.
+        ' fields, so the caller's values are saved and restored around a Pause called from an event handler.
         Do Until (PauseTimer(0, TIMER_DONE))
             Call DoEvents()
         Loop
+        ab = savedStart
+        aa = savedMsec
     End Sub
 
     Private Function PauseTimer(ByVal msec As Integer, ByVal mode As Integer) As Boolean
