@@ -98,6 +98,7 @@ Module LOAD_LG
         Return True
 
 errHandler:
+        If fh <> 0 Then FileClose(fh)
         r = "Error in LoadTextFile(" & f & ")" & vbCrLf & _
             Err.Description
         MsgBox1(r, CType(MsgBoxStyle.Critical Or MsgBoxStyle.OkOnly, MsgBoxStyle), "")
