@@ -123,12 +123,13 @@ Module USINGX
             l = l + 1
         Next i
 
+        b = InStr(b1 + l, u, "#")
         'length of 1st value
         i = Len(LTrim$(Str$(p1)))
         If i > l Then
             j = i - l
             ' The second group moves right by the same number of inserted spaces.
-            b = b + j 'mark begin of second group in the cases it has to be moved!
+            If b > 0 Then b = b + j 'mark begin of second group in the cases it has to be moved!
             r = Mid$(r, 1, (b1 - 1)) & Space$(j) & Mid$(r, b1)
             l = i
         End If
@@ -185,6 +186,7 @@ Module USINGX
             l = l + 1
         Next i
 
+        b = InStr(b1 + l, u, "#")
         'length of value
         i = Len(p1)
         If i > l Then
@@ -192,7 +194,7 @@ Module USINGX
             ' Example: using2S("Item: '#=' in section: '#'", "0012", "[EN]") inserts three spaces
             ' at column 8, the second "#" moves from 25 to 28, and the result is "Item: '0012=' in
             ' section: '[EN]'".
-            b = b + j 'mark begin of second group in the cases it has to be moved!
+            If b > 0 Then b = b + j 'mark begin of second group in the cases it has to be moved!
             r = Mid$(r, 1, (b1 - 1)) & Space$(j) & Mid$(r, b1)
             l = i
         End If
