@@ -79,6 +79,7 @@ Friend Class configF
             MousePointer = 0
             Unloading = True ' 20060302 ADDED TO HOPEFULLY STOP DOUBLE-ENTRY ON TREE-CLICK after configuration change.
             ' Setting DialogResult closes this modal dialog.
+            FormShown = False
             DialogResult = System.Windows.Forms.DialogResult.OK
         End If
         Exit Sub
