@@ -1149,7 +1149,6 @@ skipIt:
         ' Get the Authorisations.
         ' ------------------------------------------------------------------------------
         If ConfigDone Then
-            If Not newDev Then ELS_DBdelLocDev(newFKey) ' Delete Authorisations
             ' seek_Device may find any device in range, so the device it returns is checked below
             ' before anything is read.
             If Not seek_Device(lSeekType, lNr4, True) Then
@@ -1172,6 +1171,7 @@ skipIt:
                 show_Devices()
                 Exit Sub
             End If
+            If Not newDev Then ELS_DBdelLocDev(newFKey) ' Delete Authorisations
             lLim = 0
             lStart = 1
             lItem = 0
