@@ -102,12 +102,11 @@ Partial Friend Class editDevicesF
                     ' count number of ReadIDs
                     If Len(TXT_Rd1.Text) > 0 Then
                         ' Fields are counted only in order, so Rd2 is ignored when Rd1 is empty.
-                        ' The count is taken before the duplicate check, so a rejected duplicate
-                        ' is still counted.
+                        ' A duplicate is not counted, matching the entries written below.
                         countRd = countRd + 1
-                        If Len(TXT_Rd2.Text) > 0 Then
+                        If Len(TXT_Rd2.Text) > 0 AndAlso Microsoft.VisualBasic.Strings.Right("00000000" & TXT_Rd2.Text, 8) <> Microsoft.VisualBasic.Strings.Right("00000000" & TXT_Rd1.Text, 8) Then
                             countRd = countRd + 1
-                            If Len(TXT_Rd3.Text) > 0 Then
+                            If Len(TXT_Rd3.Text) > 0 AndAlso Microsoft.VisualBasic.Strings.Right("00000000" & TXT_Rd3.Text, 8) <> Microsoft.VisualBasic.Strings.Right("00000000" & TXT_Rd2.Text, 8) AndAlso Microsoft.VisualBasic.Strings.Right("00000000" & TXT_Rd3.Text, 8) <> Microsoft.VisualBasic.Strings.Right("00000000" & TXT_Rd1.Text, 8) Then
                                 countRd = countRd + 1
                             End If
                         End If

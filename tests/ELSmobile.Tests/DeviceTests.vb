@@ -213,8 +213,8 @@ Public Class DeviceTests
                 f.btnBack.PerformClick()
             End Sub)).Append(Back))
             Assert.Equal({t(484)}, msgs)
-            ' Tag type, reader count, then marker 49 and four ID bytes per reader.
-            Assert.Equal("3,3,49,0,0,18,171,49,0,0,202,254,0", Data(v1, Enumerable.Range(1, 13).ToArray()))
+            ' Tag type, the count of readers written, then marker 49 and four ID bytes per reader.
+            Assert.Equal("3,2,49,0,0,18,171,49,0,0,202,254,0", Data(v1, Enumerable.Range(1, 13).ToArray()))
             Assert.Equal("000012AB,0000CAFE,", shown)
             ' Version 3: marker 53 from byte 1, padded with 255; bytes 16-20 are kept.
             Assert.Equal("53,0,0,0,161" & String.Concat(Enumerable.Repeat(",255", 15)), Data(v3, Enumerable.Range(1, 20).ToArray()))
