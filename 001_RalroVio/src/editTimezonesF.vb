@@ -349,6 +349,7 @@ Friend Class editTimezonesF
         ' Closing the window routes through the same save prompt as the back button.
         If FormShown = True Then
             btnBack_Click(BUT_back, New System.EventArgs())
+            If FormShown = True Then e.Cancel = True
         End If
     End Sub
 
@@ -376,6 +377,7 @@ Friend Class editTimezonesF
         ' Unsaved edits of the current zone are offered for saving before another zone is loaded.
         If ask_save() = False Then
             newTZsaved = False
+            TXT_TzNr.Text = CStr(TZnum)
             TZchangeactive = False
             Exit Sub
         End If

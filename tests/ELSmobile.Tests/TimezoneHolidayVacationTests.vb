@@ -85,25 +85,28 @@ Public Class TimezoneHolidayVacationTests
                     f.OPT_Set.PerformClick()
                     ClickCell(f, 0, 2, 9, 9)
                     ClickCell(f, 0, 2, 10, 11)
+                    ' Closed with a save that is refused, the window stays.
+                    f.Close()
+                    Assert.True(f.Visible)
                     f.BUT_TzGoRight.PerformClick()
-                    title = f.LAB_title.Text
+                    title = f.LAB_title.Text & "/" & f.TXT_TzNr.Text
                     f.OPT_Delete.PerformClick()
                     ClickCell(f, 0, 1)
                     ClickCell(f, 0, 1)
                     f.BUT_TzGoLeft.PerformClick()
                     f.BUT_back.PerformClick()
                 End Sub),
-                Dialogs.Answer(MsgBoxResult.Ok), Dialogs.Answer(MsgBoxResult.Ok), Dialogs.Answer(MsgBoxResult.Yes),
-                Dialogs.Answer(MsgBoxResult.Ok), Dialogs.Answer(MsgBoxResult.Yes))
+                Dialogs.Answer(MsgBoxResult.Ok), Dialogs.Answer(MsgBoxResult.Ok), Dialogs.Answer(MsgBoxResult.Yes), Dialogs.Answer(MsgBoxResult.Ok),
+                Dialogs.Answer(MsgBoxResult.Yes), Dialogs.Answer(MsgBoxResult.Ok), Dialogs.Answer(MsgBoxResult.Yes))
                 e.LoadForm()
                 e.selectTZ(5)
                 Assert.Equal(DialogResult.OK, e.ShowDialog())
                 ' A period ending at its start is refused; one inside the first is warned of and its save refused, so
-                ' zone 5 stays. With both periods deleted, the next zone saves it by deleting it.
+                ' the window and zone 5 stay. With both periods deleted, the next zone saves it by deleting it.
                 Dim overlap = t(518) & " (" & t(121) & ")"
-                Assert.Equal({t(189), overlap, t(188), overlap, t(188)}, d.Messages)
+                Assert.Equal({t(189), overlap, t(188), overlap, t(188), overlap, t(188)}, d.Messages)
             End Using
-            Assert.Equal(t(7) & " 5", title)
+            Assert.Equal(t(7) & " 5/5", title)
             Assert.Equal(0, ELS_DBreadTim(5, Space(84)))
             Assert.Equal(t(7) & " 4", e.LAB_title.Text)
         End Sub)
