@@ -41,6 +41,7 @@ Partial Friend Class editholidaysF
         ' is read.
         If DateTimePicker1.Value.Year > 2099 Or DateTimePicker1.Value.Year < 2000 Then
             MsgBox1(t(56), MsgBoxStyle.Critical, "[!]")
+            Exit Sub
         Else
             ELS_DBwriteHol(holidayNum, iday, imonth, 20, iyear)
         End If

@@ -192,7 +192,7 @@ Public Class TimezoneHolidayVacationTests
                 For Each day In {#12/31/1999#, #1/1/2100#, #12/31/2099#}
                     h.DateTimePicker1.Value = day
                     Raise(h, "BUT_Set_Click", h.BUT_Set, EventArgs.Empty)
-                    If day.Year <> 2099 Then Assert.Equal(0, ELS_DBreadHol(4, 0, 0, 0, 0))
+                    If day.Year <> 2099 Then Assert.Equal("0 None", ELS_DBreadHol(4, 0, 0, 0, 0) & " " & h.DialogResult.ToString())
                 Next
                 Assert.Equal({t(56), t(56), t(192), t(56), t(56)}, d.Messages)
             End Using
