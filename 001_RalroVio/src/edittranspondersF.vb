@@ -513,7 +513,6 @@ Friend Class edittranspondersF
         ' written back below, so the rounding alone does not mark the form as changed again.
         If saving Then Exit Sub
         saving = True
-        savedinthissession = True
 
         dataSaved2 = True
         BUT_Save.Enabled = False
@@ -640,7 +639,13 @@ Friend Class edittranspondersF
         '
         If date_from.Ticks > date_to.Ticks Then
             Call MsgBox1(t(56) & vbCrLf & VB.Right("00" & to_day, 2) & "." & VB.Right("00" & to_month, 2) & ".20" & VB.Right("00" & to_year, 2) & " < " & VB.Right("00" & from_day, 2) & "." & VB.Right("00" & from_month, 2) & ".20" & VB.Right("00" & from_year, 2) & " !", MsgBoxStyle.Critical Or MsgBoxStyle.OKOnly, "[!]")
+            dataSaved2 = False
+            BUT_Save.Enabled = True
+            MousePointer = 0
+            saving = False
+            Exit Sub
         End If
+        savedinthissession = True
         '
         ' --- first: get old man
         '

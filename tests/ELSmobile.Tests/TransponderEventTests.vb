@@ -131,7 +131,7 @@ Public Class TransponderEventTests
                 Pick(e.LST_Access, t(583))
                 e.BUT_Remove.PerformClick()
                 e.MI_AccessList_ChangeTimezone.PerformClick()
-                ' A start after the end is reported; the save goes on.
+                ' A start after the end is reported and nothing is saved.
                 e.DTP_from.Value = New Date(2026, 1, 1)
                 e.DTP_to.Value = New Date(2025, 12, 31)
                 e.btnBack.PerformClick()
@@ -142,8 +142,8 @@ Public Class TransponderEventTests
             End Sub), Dialogs.Answer(MsgBoxResult.Ok), Dialogs.Answer(MsgBoxResult.Ok), Dialogs.Answer(MsgBoxResult.Yes), Dialogs.Answer(MsgBoxResult.Ok))
             Assert.Equal("5,32", offered)
             Assert.Equal({t(181) & " 5" & vbCrLf & t(200) & " 1", t(57), t(188), t(56) & vbCrLf & "31.12.2025 < 01.01.2026 !"}, msgs)
-            ' The new timezone went to ELS-P alone; Yes saved the removed access as none.
-            Assert.Equal({5, 255}, {Tz(Slot(21), trd), Tz(Slot(34), trd)})
+            ' The new timezone went to ELS-P alone; the removed access was not saved.
+            Assert.Equal({5, 32}, {Tz(Slot(21), trd), Tz(Slot(34), trd)})
         End Sub)
     End Sub
 
