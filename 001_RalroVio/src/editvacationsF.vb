@@ -28,6 +28,7 @@ Friend Class editvacationsF
         fYear = DateTimePicker1.Value.Year Mod 100
         If DateTimePicker1.Value.Year < 2000 Or DateTimePicker1.Value.Year > 2099 Then
             MsgBox1(t(56), MsgBoxStyle.Critical, "[!]")
+            Exit Sub
         Else
             tDay = DateTimePicker2.Value.Day
             tMonth = DateTimePicker2.Value.Month
@@ -36,15 +37,18 @@ Friend Class editvacationsF
             tYear = DateTimePicker2.Value.Year Mod 100
             If DateTimePicker2.Value.Year < 2000 Or DateTimePicker2.Value.Year > 2099 Then
                 MsgBox1(t(56), MsgBoxStyle.Critical, "[!]")
+                Exit Sub
             ElseIf DateTimePicker1.Value > DateTimePicker2.Value Then
                 MsgBox1(t(192), MsgBoxStyle.Critical, "[!]")
+                Exit Sub
             ElseIf ELS_DBwriteVac(vacationNum, fDay, fMonth, 20, fYear, tDay, tMonth, 20, tYear) = 0 Then
                 PDA_log("VAC: Could not write vacations due to errors [138]")
+                Exit Sub
             End If
 
         End If
-        ' The dialog closes as Cancel on every path, so callers cannot tell a save from a
-        ' rejection.
+        ' The dialog closes as Cancel only after a successful save; on a rejection or a failed
+        ' write it stays open.
         Me.DialogResult = System.Windows.Forms.DialogResult.Cancel
     End Sub
 

@@ -186,7 +186,8 @@ Public Class TimezoneHolidayVacationTests
                     v.DateTimePicker1.Value = span(0)
                     v.DateTimePicker2.Value = span(1)
                     Raise(v, "BUT_Set_Click", v.BUT_Set, EventArgs.Empty)
-                    If span(0).Year <> 2000 Then Assert.Equal(0, ELS_DBreadVac(3, 0, 0, 0, 0, 0, 0, 0, 0))
+                    ' Refused: nothing is written and the dialog stays open.
+                    If span(0).Year <> 2000 Then Assert.Equal("0 None", ELS_DBreadVac(3, 0, 0, 0, 0, 0, 0, 0, 0) & " " & v.DialogResult.ToString())
                 Next
                 h.set_date(4)
                 For Each day In {#12/31/1999#, #1/1/2100#, #12/31/2099#}
