@@ -638,7 +638,7 @@ Friend Class eventsF
 												Else
 													' Transponder code is not in our database and will be displayed in letters
 													.SubItems.Add(hex0(xEvdata_TYP, 2) + "." + hex0(xEvdata_NUM, 8))
-													EventList.Items.Add("->" + hex0(xEvdata_TYP, 2) + "." + hex0(xEvdata_NUM, 8))
+													Info = "->" + hex0(xEvdata_TYP, 2) + "." + hex0(xEvdata_NUM, 8)
 												End If
 											Else
 												.SubItems.Add(hex0(xEvdata_TYP, 2) + "." + hex0(xEvdata_NUM, 8))
@@ -1028,8 +1028,8 @@ Friend Class eventsF
 			If DeviceTree.SelectedNode Is Nothing Then Exit Sub
 			If DeviceTree.SelectedNode.Parent Is Nothing Then Exit Sub
 			NodeIdxStr = DeviceTree.SelectedNode.Name
-			' Device node names are "IDX_" plus a three-digit counter, so Mid from position 5
-			' yields the counter. Type nodes have no parent and are rejected above.
+			' Device node names are "IDX_" plus a three-digit index, so Mid from position 5
+			' yields the index. Type nodes have no parent and are rejected above.
 			selNodeIdx = valI(Mid(NodeIdxStr, 5))
 			Select Case intMenuResult
 				Case 1 ' view events from selected ELS Device
@@ -1124,8 +1124,6 @@ Friend Class eventsF
 		If TAB_busy Then Exit Sub
 		TAB_busy = True 'prevent re-entrant call by MenuAction
 
-		Dim counter As Integer = 0
-
 		MousePointer = 11
 
 		TXT_DeviceName.Text = ""
@@ -1195,9 +1193,9 @@ Friend Class eventsF
 				End Select
 				DevID = ELS_DBfindELSdeviceID(TypID, valHexStrI(outstr))
 				xTXT_TYP = "TYP_" + impulskontrolle
-				' counter runs across all types and never restarts. Its value becomes the node
-				' name that DoMenuAction later parses.
-				xTXT_IDX = "IDX_" + str0(counter, 3)
+				' The node name holds list number times ten plus entry, the index that
+				' DoMenuAction later parses and show_Evts/del_Evts split by ten.
+				xTXT_IDX = "IDX_" + str0(i * 10 + j, 3)
 				If Not DeviceTree.Nodes.ContainsKey(xTXT_TYP) Then
 					DeviceTree.Nodes.Add(xTXT_TYP, impulskontrolle & " - " & xTXT_DEV, Icon_ID_Value)
 					DeviceTree.Nodes(xTXT_TYP).SelectedImageIndex = DeviceTree.Nodes(xTXT_TYP).ImageIndex
@@ -1221,7 +1219,6 @@ Friend Class eventsF
 				' The Tag holds the "TT.NNNNNNNN" key, which the loop below compares to reselect
 				' the current device after the rebuild.
 				DeviceTree.Nodes.Item(xTXT_TYP).Nodes(xTXT_IDX).Tag = impulskontrolle & "." & outstr
-				counter += 1
 			Next j
 		Next i
 		Dim devtypMatches() As TreeNode
@@ -1595,6 +1592,7 @@ Friend Class eventsF
 
 			FileClose(oFileNumber)
 		Catch excep As System.Exception
+			If oFileNumber <> 0 Then FileClose(oFileNumber)
 			MsgBox1(t(487) & vbCrLf & vbCrLf & FileName & vbCrLf & t(587) & ": " & Err.Number & " - " & excep.Message, MsgBoxStyle.Critical)
 		End Try
 
