@@ -44,15 +44,15 @@ Public Class mainF
     End Property
     '-----------------------------------------------------------------------------------
     Private Sub LAB_Management_Click(ByVal Sender As System.Object, ByVal e As System.EventArgs) Handles LAB_Management.DoubleClick
-        PIC_Management_Click(PIC_Management, New System.EventArgs())
+        If SINGLECLICK Then PIC_Management_Click(PIC_Management, New System.EventArgs()) Else PIC_Management_DoubleClick(PIC_Management, New System.EventArgs())
     End Sub
     '-----------------------------------------------------------------------------------
     Private Sub LAB_OneButtonGo_Click(ByVal Sender As System.Object, ByVal e As System.EventArgs) Handles LAB_OneButtonGo.DoubleClick
-        PIC_OneButtonGo_Click(PIC_OneButtonGo, New System.EventArgs())
+        If SINGLECLICK Then PIC_OneButtonGo_Click(PIC_OneButtonGo, New System.EventArgs()) Else PIC_OneButtonGo_DoubleClick(PIC_OneButtonGo, New System.EventArgs())
     End Sub
     '-----------------------------------------------------------------------------------
     Private Sub LAB_PcConnection_Click(ByVal Sender As System.Object, ByVal e As System.EventArgs) Handles LAB_PcConnection.DoubleClick
-        PIC_PcConnection_Click(PIC_PcConnection, New System.EventArgs())
+        If SINGLECLICK Then PIC_PcConnection_Click(PIC_PcConnection, New System.EventArgs()) Else PIC_PcConnection_DoubleClick(PIC_PcConnection, New System.EventArgs())
     End Sub
     '-----------------------------------------------------------------------------------
     'Clicking an image or its caption will execute the same procedures
@@ -130,7 +130,7 @@ Public Class mainF
 
     Private Sub mainF_KeyUp(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyUp
         If e.KeyCode = Keys.F8 Then OneButtonGo_Show() : Exit Sub
-        If e.KeyCode = Keys.F9 Then PcConnection_Show() : Exit Sub
+        If e.KeyCode = Keys.F9 Then CheckIsAdmin() : PcConnection_Show() : Exit Sub
         If e.KeyCode = Keys.F10 Then Management_Show() : Exit Sub
     End Sub
 
@@ -406,7 +406,7 @@ Error_Routine:
         ' While the to-do list is maximized, a close request only restores the normal layout and
         ' the application keeps running.
         If isToDoListMaximized Then
-            LST_ToDo_MinMax()
+            LST_ToDo_MinMax() : Unloading = False
         Else
             ' Only the Exit button sets AskForExit to True. Management_Show clears it before
             ' closing, so an exit requested from that dialog skips the question.
