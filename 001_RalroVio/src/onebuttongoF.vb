@@ -123,6 +123,10 @@ Friend Class onebuttongoF
                         AppendText(t(74) & vbCrLf & t(76) & " ")
                         error_flag = Not GO_FOR_PROTECTOR_OR_GUARDIAN()
                     Case Else
+                        cleanup_Communication()
+                        StopPlayingSound()
+                        PlaySoundFile(WorkingDir & "OBGstop.wav", False, True)
+                        btnBack.Visible = True
                         Return False
                 End Select
             End If
@@ -356,7 +360,7 @@ Friend Class onebuttongoF
         If DeviceID = 200 Then
             AppendText(AddHdLR(t(98)) & vbCrLf)
             AppendText(t(80) & vbCrLf)
-            error_flag = True
+            error_flag = False
             GoTo End_Of_OBG_for_ELSP
         End If
 
@@ -1107,7 +1111,7 @@ End_Of_OBG_for_ELSP:
         If DeviceID = 200 Then
             AppendText(AddHdLR(t(98)) & vbCrLf)
             AppendText(t(80) & vbCrLf)
-            error_flag = True
+            error_flag = False
 
         Else
 
@@ -1248,6 +1252,8 @@ End_Of_OBG_for_ELSP:
                     msg = "Error: Device DbMode = " & DbModeString & " /  System DbMode = " & SystemDbModeString & vbCrLf & _
                         "ObjectID = 0xFFFFFF / SingleID = 0xFFFFFF / AreaID = 0xFFFF / ObjectPWD = 0xFFFFFFFF" & vbCrLf & _
                         Space(30) & "Programming cancelled ..."
+                    AppendText(msg & vbCrLf)
+                    GoTo End_Of_OBG_for_Dom
                 End If
             Else
                 If PROTECTOR_setIDs(SingleIDi, ObjectIDi, AreaIDi, group_validation) = 0 Then
@@ -1659,7 +1665,7 @@ End_Of_OBG_for_ELSP:
                             AppendText(vbCrLf & t(91) & " " & i & vbCrLf)
                             PDA_log(String.Format("OBG: error reading block " & i & " of {0} [0162]", ProtectorName))
                             AppendText(t(45) & vbCrLf)
-                            ELS_DBwriteEvents(0, 0, CShort(0), CStr(0), 0)
+                            ELS_DBwriteProtectorEvents(0, 0, CShort(0), CStr(0), 0)
                             GoTo End_Of_OBG_for_Dom
                         End If
 
