@@ -66,12 +66,14 @@ Friend Class pcclientF
                         ' is left before the timer starts.
                         If domComDll_openIr(PCcomPort) <> 1 Then
                                 ScreenMousePointer = 0
+                                MousePointer = 0
                                 MsgBox1(t(44), MsgBoxStyle.Critical, "")
                                 BUT_Back_Click(btnBack, New System.EventArgs())
                                 Exit Sub
                         End If
                 End If
                 ScreenMousePointer = 0
+                MousePointer = 0
                 TIM_Animation.Enabled = True
                 PDA_log("user: started PC client mode [0007]")
                 ' Demo mode keeps the animation and log but does not resume the PC client.
