@@ -777,7 +777,7 @@ MExit:
                 If ELS_MOBILE.ELS4PDA_SERVICE Then
                     Select Case BSX
 
-                        Case 1
+                        Case 0
                             AddToList("Low-Power-Mode: " & t(162))                 ' is deactivated
                         Case 2
                             AddToList("Low-Power-Mode: " & t(161))
@@ -1751,10 +1751,13 @@ MOne:
                 SV += 1
             Next SVB
 
+            Dim oldImage As Image = picBattery.Image
             picBattery.Image = New Bitmap(backBuffer)
-            backBuffer = Nothing
+            If oldImage IsNot Nothing Then oldImage.Dispose()
             myBufferGraphicsObject.Dispose()
             myBufferGraphicsObject = Nothing
+            backBuffer.Dispose()
+            backBuffer = Nothing
         End If      '04 extended output
 
 
