@@ -255,7 +255,15 @@ Friend Class systemF
             Call DLL_CloseDatabase()
             ' The third argument overwrites an existing file of the same name on the card without
             ' asking.
-            System.IO.File.Copy(WorkingDir & "ELSmobile.db", SaveFileDialog1.FileName, True)
+            Try
+                System.IO.File.Copy(WorkingDir & "ELSmobile.db", SaveFileDialog1.FileName, True)
+            Catch ex As Exception
+                MousePointer = 0
+                Unloading = True
+                MsgBox1(ex.Message, MsgBoxStyle.Critical, "[!]")
+                DialogResult = Windows.Forms.DialogResult.OK 'hide systemF
+                Exit Sub
+            End Try
             MousePointer = 0
             Unloading = True
             MsgBox1(t(20), MsgBoxStyle.Information + MsgBoxStyle.OkOnly, "[!]")
@@ -280,7 +288,15 @@ Friend Class systemF
             Call DLL_CloseDatabase()
             ' The chosen file replaces the working database with no further confirmation; the old
             ' contents are lost.
-            System.IO.File.Copy(OpenFileDialog1.FileName, WorkingDir & "ELSmobile.db", True)
+            Try
+                System.IO.File.Copy(OpenFileDialog1.FileName, WorkingDir & "ELSmobile.db", True)
+            Catch ex As Exception
+                MousePointer = 0
+                Unloading = True
+                MsgBox1(ex.Message, MsgBoxStyle.Critical, "[!]")
+                DialogResult = Windows.Forms.DialogResult.OK 'hide systemF
+                Exit Sub
+            End Try
             MousePointer = 0
             Unloading = True
             MsgBox1(t(20), MsgBoxStyle.Information + MsgBoxStyle.OkOnly, "[!]")
