@@ -73,7 +73,7 @@ Class ListViewItemComparer
         compare1 = String.Compare(Xtext, Ytext, True)
         ' Texts that differ only in case stay equal. Otherwise two numeric texts compare by value,
         ' so "9" sorts before "10".
-        If compare1 <> 0 AndAlso IsNumeric(Xtext) AndAlso IsNumeric(Ytext) Then
+        If compare1 <> 0 AndAlso IsNumeric(Xtext) AndAlso IsNumeric(Ytext) AndAlso CDbl(Xtext) <> CDbl(Ytext) Then
             compare1 = IIf(CDbl(Xtext) > CDbl(Ytext), 1, -1)
         End If
         If OrderOfSort = SortOrder.Ascending Then

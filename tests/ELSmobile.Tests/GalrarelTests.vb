@@ -197,6 +197,9 @@ Public Class GalrarelTests
         Assert.Equal("9,10,100", lv.Col(1))
         lv.ClickColumn(1)
         Assert.Equal("100,10,9", lv.Col(1))
+        ' The same number written twice orders one way only.
+        Dim x As New ListViewItem({"", "010"}), y As New ListViewItem({"", "10"})
+        Assert.Equal(-lv.ListViewItemSorter.Compare(x, y), lv.ListViewItemSorter.Compare(y, x))
         AddHandler lv.ColumnClickX, Sub(ByRef ok As Boolean) ok = False
         lv.ClickColumn(0)
         Assert.Equal("100,10,9", lv.Col(1))
