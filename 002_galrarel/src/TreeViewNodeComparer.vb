@@ -76,7 +76,7 @@ Class TreeViewNodeComparer
         ' Texts that differ only in case stay equal. Otherwise two numeric texts compare by value,
         ' so "2" sorts before "10".
         If compare1 <> 0 AndAlso IsNumeric(s1) AndAlso IsNumeric(s2) Then
-            compare1 = IIf(CDbl(s1) > CDbl(s2), 1, -1)
+            If CDbl(s1) <> CDbl(s2) Then compare1 = IIf(CDbl(s1) > CDbl(s2), 1, -1)
         End If
         If OrderOfSort = SortOrder.Ascending Then
             Compare = compare1

@@ -237,5 +237,8 @@ Public Class GalrarelTests
         Assert.Equal({"9,10,A,b", "b,10,A,9", "z,a"}, {Kids(a.Nodes), Kids(z.Nodes), Kids(tv.Nodes)})
         tv.NodeSorted(a, SortOrder.Descending) = True
         Assert.Equal("b,A,10,9", Kids(a.Nodes))
+        ' The same number written twice orders one way only.
+        Dim x = a.Nodes.Add("010"), y = a.Nodes.Add("10")
+        Assert.Equal(-tv.TreeViewNodeSorter.Compare(x, y), tv.TreeViewNodeSorter.Compare(y, x))
     End Sub
 End Class
