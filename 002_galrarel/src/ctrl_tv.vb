@@ -508,10 +508,10 @@ ErrorHandler:
             xX = xX + xControl.Left
             xY = xY + xControl.Top
             If TypeOf xControl Is Form Then
-                ' The whole size difference is added. Example: a form 816 wide with a client width
-                ' of 800 adds 16 to X.
-                xX = xX + (DirectCast(xControl, Form).Width - DirectCast(xControl, Form).ClientRectangle.Width)
-                xY = xY + (DirectCast(xControl, Form).Height - DirectCast(xControl, Form).ClientRectangle.Height)
+                ' Only the leading border is added. Example: a form 816 wide with a client width
+                ' of 800 adds 8 to X.
+                xX = xX + (DirectCast(xControl, Form).Width - DirectCast(xControl, Form).ClientRectangle.Width) \ 2
+                xY = xY + (DirectCast(xControl, Form).Height - DirectCast(xControl, Form).ClientRectangle.Height) - (DirectCast(xControl, Form).Width - DirectCast(xControl, Form).ClientRectangle.Width) \ 2
             End If
             xControl = xControl.Parent
         Loop
@@ -521,7 +521,7 @@ ErrorHandler:
         If Not tvHighLightNode Is Nothing Then
             ' The selection follows the drag target, and the flag keeps that from raising ClickX.
             ' The selection saved in tv_DragEnter comes back on leave or drop.
-            If Not SelectedNode.Equals(tvHighLightNode) Then
+            If SelectedNode Is Nothing OrElse Not SelectedNode.Equals(tvHighLightNode) Then
                 tvDisableNextSelectClick = True
                 SelectedNode = tvHighLightNode
             End If
@@ -598,7 +598,7 @@ ErrorHandler:
         If xNode.IsExpanded AndAlso Not xNode.FirstNode Is Nothing Then
             GetNextNode = xNode.FirstNode
         ElseIf xNode.NextNode Is Nothing Then
-            If xNode.Parent.NextNode Is Nothing Then
+            If xNode.Parent Is Nothing OrElse xNode.Parent.NextNode Is Nothing Then
                 Exit Function
             End If
             GetNextNode = xNode.Parent.NextNode
@@ -748,19 +748,24 @@ ErrorHandler:
         Else
             sep = vbTab
         End If
-        ' With a single root node, the selected node's text is copied without a line break.
+        ' With a single root node, the selected node's text (or the root's text when nothing is
+        ' selected) is copied without a line break.
         If iCount = 1 Then
-            xStr = SelectedNode.Text
+            If SelectedNode Is Nothing Then
+                xStr = Nodes(0).Text
+            Else
+                xStr = SelectedNode.Text
+            End If
             Clipboard.Clear()
             Clipboard.SetText(xStr)
         Else
-            ' Example: roots "A" and "B" give "A", CRLF, "B", CRLF.
+            ' Example: roots "A" and "B" give "A", sep, "B", CRLF.
             For i = 0 To Nodes.Count - 1
                 xStr = Nodes(i).Text
                 If xString = "" Then
                     xString = xStr
                 Else
-                    xString = xString & vbCrLf & xStr
+                    xString = xString & sep & xStr
                 End If
             Next
             Clipboard.Clear()
