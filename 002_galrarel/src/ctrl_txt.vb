@@ -189,7 +189,7 @@ Error99:
         Erase txtArray
         doTest = Not (MinValue = 0 And MaxValue = 0)
         x = Split(a, ",")
-        If UBound(x) = -1 Then checkArray = True : Exit Function
+        If UBound(x) = -1 Or a = "" Then checkArray = True : Exit Function
         Do
             For i = 0 To UBound(x)
                 p1 = InStr(1, x(i), "-")

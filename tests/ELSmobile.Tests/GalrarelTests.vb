@@ -146,6 +146,7 @@ Public Class GalrarelTests
     <InlineData("-5", 0, 0, "ERR")>
     <InlineData("3-", 0, 0, "ERR")>
     <InlineData("1,a", 0, 0, "ERR")>
+    <InlineData("", 0, 0, "")>
     Sub ArrayError_ChecksAndReformats(ByVal text As String, ByVal min As Integer, ByVal max As Integer, ByVal expected As String)
         Dim t = Box(galrarel.ctrl_txt.KeyCheckEnum.kcArray, text, min, max)
         Assert.Equal(expected, Checked(t, t.ArrayError()))
