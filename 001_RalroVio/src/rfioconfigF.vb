@@ -369,6 +369,7 @@ LoadIOConfig1:
 
 ' Any runtime error is reported, then the cursor is reset through LoadIOConfig1.
 ProcError:
+        If mnFilNum <> 0 Then FileClose(mnFilNum)
         Display_ErrMsg(Err, Me.Name, "LoadIOConfig", "", False)
         Resume LoadIOConfig1
     End Sub
@@ -428,6 +429,7 @@ Sicher_IOConfig_End:
         Exit Sub
 
 ProcError:
+        If mnFilNum <> 0 Then FileClose(mnFilNum)
         Display_ErrMsg(Err, Me.Name, "SaveIOConfig", "", False)
         Resume Sicher_IOConfig_End
     End Sub

@@ -1940,6 +1940,7 @@ MOne:
             End If
 
         Catch ex As Exception
+            If Datei <> 0 Then FileClose(Datei)
             tb = "Error: " & CStr(Err.Number) & " - " & ex.Message
             MsgBox1(tb, MsgBoxStyle.Exclamation, "")
         End Try
