@@ -22,11 +22,11 @@ Public Class BatteryDepassivF
          Dim c As System.Windows.Forms.Control
          FrmMousePtr = Value
          Select Case FrmMousePtr
-            Case 0 ' Default
+            Case mpDefault ' Default
                Me.Cursor = Cursors.Default
-            Case 11 ' Arrow Wait
+            Case mpHourGlass ' Arrow Wait
                Me.Cursor = Cursors.WaitCursor
-            Case 13 ' Arrow Wait
+            Case mpArrowHourGlass ' Arrow Wait
                Me.Cursor = Cursors.AppStarting
             Case Else
                ' Only the values 0, 11 and 13 are accepted; any other value raises error 5.
@@ -53,7 +53,7 @@ Public Class BatteryDepassivF
       Dim ok As Boolean
       ' MousePointer stays non-zero while saving, and FormClosing refuses to close until it is 0,
       ' so both branches below must reset it.
-      MousePointer = 11
+      MousePointer = mpHourGlass
       ' Channels are written in order 0 to 3. On the first failure the loop stops, so earlier
       ' channels are already stored and later ones are not.
       For i = 0 To 3
@@ -62,10 +62,10 @@ Public Class BatteryDepassivF
       Next
       If ok Then
          Pause(200) ' Windows 7
-         MousePointer = 0
+         MousePointer = mpDefault
          Me.DialogResult = DialogResult.OK
       Else
-         MousePointer = 0
+         MousePointer = mpDefault
       End If
    End Sub
 
@@ -260,7 +260,7 @@ Public Class BatteryDepassivF
    Private Sub serviceF_FormClosing(ByVal sender As System.Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles MyBase.FormClosing
       ' Blocks closing while a save is running (MousePointer 11). A path that leaves it non-zero
       ' leaves the form unclosable.
-      If MousePointer <> 0 Then
+      If MousePointer <> mpDefault Then
          e.Cancel = True
          Exit Sub
       End If

@@ -29,7 +29,7 @@ Module COMMUNICATIONS
             Exit Function
         End If
 
-        ScreenMousePointer = 11     'MousePointerConstants.vbHourglass
+        ScreenMousePointer = mpHourGlass     'MousePointerConstants.vbHourglass
 
         ' Closing before opening means a repeated call reopens the port rather than relying on an
         ' earlier open.
@@ -38,7 +38,7 @@ Module COMMUNICATIONS
         domComDll_setMAXCONNECTIONRETRIES(RetryCount)
 
         ' Restored before the check, so both outcomes leave the default pointer.
-        ScreenMousePointer = 0 'MousePointerConstants.vbDefault
+        ScreenMousePointer = mpDefault 'MousePointerConstants.vbDefault
         If domComDll_isIrPortOpen() = 0 Then
             PDA_log("PRE: [!]Infrared port not open! [0121]")
             If showmsg Then
@@ -66,7 +66,7 @@ Module COMMUNICATIONS
         ' bSearchProt is set.
         Dim retries As Byte
         seek_Device = False
-        ScreenMousePointer = 11     'MousePointerConstants.vbHourglass
+        ScreenMousePointer = mpHourGlass     'MousePointerConstants.vbHourglass
         ' Clears a stop left over from an earlier search, which would otherwise end this one at
         ' once.
         statusF.StopRequestReset()
@@ -86,7 +86,7 @@ Module COMMUNICATIONS
             ' ELS_DEVsetType(0), unlike the end of the search.
             If statusF.StopRequested Then
                 'Abort requested
-                ScreenMousePointer = 0
+                ScreenMousePointer = mpDefault
                 statusF.PowerOff()
                 Exit Function
             End If
@@ -110,7 +110,7 @@ Module COMMUNICATIONS
                 End Select
 
                 seek_Device = True
-                ScreenMousePointer = 0 'MousePointerConstants.vbDefault
+                ScreenMousePointer = mpDefault 'MousePointerConstants.vbDefault
                 statusF.PowerOff()
                 Exit Function
             End If
@@ -125,7 +125,7 @@ Module COMMUNICATIONS
                 DoEvents()
                 If statusF.StopRequested Then
                     'Abort requested
-                    ScreenMousePointer = 0
+                    ScreenMousePointer = mpDefault
                     statusF.PowerOff()
                     Exit Function
                 End If
@@ -138,7 +138,7 @@ Module COMMUNICATIONS
                 If PROTECTOR_Connect() = 1 Then
                     If PROTECTOR_getDeviceNum(devType, DevNum) <> 0 Then
                         seek_Device = True
-                        ScreenMousePointer = 0 'MousePointerConstants.vbDefault
+                        ScreenMousePointer = mpDefault 'MousePointerConstants.vbDefault
                         statusF.PowerOff()
                         Exit Function
                     End If
@@ -147,7 +147,7 @@ Module COMMUNICATIONS
 
         Next
 
-        ScreenMousePointer = 0 'MousePointerConstants.vbDefault
+        ScreenMousePointer = mpDefault 'MousePointerConstants.vbDefault
         statusF.PowerOff()
         ' The outputs are cleared here, so a search that finds nothing never returns values from a
         ' failed attempt.

@@ -16,11 +16,11 @@ Module FUNCTIONS1
 
         ScrMousePtr = Value
         Select Case ScrMousePtr
-            Case 0 'Default
+            Case mpDefault 'Default
                 Cursor.Current = Cursors.Default
-            Case 11 'Waiting
+            Case mpHourGlass 'Waiting
                 Cursor.Current = Cursors.WaitCursor
-            Case 13 'Beschäftigt, arbeitet im Hintergrund
+            Case mpArrowHourGlass 'Beschäftigt, arbeitet im Hintergrund
                 Cursor.Current = Cursors.AppStarting
             Case Else
                 ' Error 5 is an invalid procedure call. Only 0, 11 and 13 are accepted.

@@ -21,11 +21,11 @@ Friend Class configF
             ' Only 0, 11 and 13 are supported. Any other value raises runtime error 5 after
             ' FrmMousePtr has already been stored.
             Select Case FrmMousePtr
-                Case 0
+                Case mpDefault
                     Me.Cursor = System.Windows.Forms.Cursors.Default
-                Case 11
+                Case mpHourGlass
                     Me.Cursor = System.Windows.Forms.Cursors.WaitCursor
-                Case 13
+                Case mpArrowHourGlass
                     Me.Cursor = System.Windows.Forms.Cursors.AppStarting
                 Case Else
                     'Handle Non-Implemented cases
@@ -54,9 +54,9 @@ Friend Class configF
         Dim function_e As Integer
 
         lang = readReg("LANGUAGE")
-        MousePointer = 11
+        MousePointer = mpHourGlass
         languageF.LoadForm()
-        MousePointer = 0
+        MousePointer = mpDefault
         languageF.ShowDialog()
         Sleep((50))
         lang2 = readReg("LANGUAGE")
@@ -73,10 +73,10 @@ Friend Class configF
             splashF.Show()
             splashF.BringToFront()
             splashF.Refresh()
-            MousePointer = 11
+            MousePointer = mpHourGlass
             Call DLL_CloseDatabase()
             splashF.Hide()
-            MousePointer = 0
+            MousePointer = mpDefault
             Unloading = True ' 20060302 ADDED TO HOPEFULLY STOP DOUBLE-ENTRY ON TREE-CLICK after configuration change.
             ' Setting DialogResult closes this modal dialog.
             FormShown = False
@@ -87,11 +87,11 @@ Friend Class configF
 
     Private Sub BUT_EditDepassivation_Click(ByVal Sender As Object, ByVal e As EventArgs) Handles BUT_EditDepassivation.Click
 
-        MousePointer = 11
+        MousePointer = mpHourGlass
         ' A new instance is created on each click and is closed after its dialog returns.
         Dim BatteryDepassivF As New BatteryDepassivF
         BatteryDepassivF.LoadForm()
-        MousePointer = 0
+        MousePointer = mpDefault
         BatteryDepassivF.ShowDialog()
         Sleep((50))
         BatteryDepassivF.Close()
@@ -275,7 +275,7 @@ Friend Class configF
         ' back into itself. It must be cleared at the end or the combo stops responding.
         RegenerateInProgress_IrPcPort = True 'AS 20070313
 
-        MousePointer = 11
+        MousePointer = mpHourGlass
         DoEvents()
 
         CI = GetItemData(CMB_IrPcPort, CMB_IrPcPort.SelectedIndex)
@@ -346,7 +346,7 @@ Friend Class configF
 
             End If
         End If
-        MousePointer = 0
+        MousePointer = mpDefault
         RegenerateInProgress_IrPcPort = False 'AS 20070313
     End Sub
 
@@ -532,13 +532,13 @@ Friend Class configF
         chkSingleClick.Checked = SINGLECLICK
 
         '=================
-        ScreenMousePointer = 11
+        ScreenMousePointer = mpHourGlass
         Pause((50))
 
         Call regenerateComPorts()
 
 
-        ScreenMousePointer = 0
+        ScreenMousePointer = mpDefault
     End Sub
 
     Public Sub LoadForm()
@@ -630,7 +630,7 @@ Friend Class configF
 
         RegenerateInProgress_TLPort = True 'AS 20070313
 
-        MousePointer = 11
+        MousePointer = mpHourGlass
         Dim S As String
         DoEvents()
         p = GetItemData(CMB_TLPort, CMB_TLPort.SelectedIndex)
@@ -676,7 +676,7 @@ Friend Class configF
         Else
             TXT_TLPortAddress.BackColor = Color.Red 'INVALID
         End If
-        MousePointer = 0
+        MousePointer = mpDefault
         RegenerateInProgress_TLPort = False 'AS 20070313
     End Sub
 

@@ -45,11 +45,11 @@ Friend Class devicesF
             ' Only 0, 11 and 13 are accepted; any other value raises error 5 before any control is
             ' changed.
             Select Case FrmMousePtr
-                Case 0
+                Case mpDefault
                     Me.Cursor = Cursors.Default ' Default
-                Case 11
+                Case mpHourGlass
                     Me.Cursor = Cursors.WaitCursor ' Wait
-                Case 13
+                Case mpArrowHourGlass
                     Me.Cursor = Cursors.AppStarting ' Wait
                 Case Else
                     Err.Raise(5) ' Invalid procedure call.
@@ -95,7 +95,7 @@ Friend Class devicesF
             MsgBox1(lString, MsgBoxStyle.Exclamation + MsgBoxStyle.OKOnly, "")
             Exit Sub
         End If
-        MousePointer = 11
+        MousePointer = mpHourGlass
         PDA_log("DEV: user wants to add a device [0035]")
         ' On the failure paths only domComDll_closeIr is called. cleanup_Communication is reached
         ' only after a device has been found.
@@ -126,7 +126,7 @@ Friend Class devicesF
         End Select
         cleanup_Communication()
 cleanExit:
-        MousePointer = 0
+        MousePointer = mpDefault
     End Sub
 
     Private Sub btnRFConfig_Click(ByVal Sender As System.Object, ByVal e As System.EventArgs) Handles btnRFConfig.Click
@@ -141,17 +141,17 @@ cleanExit:
             MsgBox1(lString, MsgBoxStyle.Exclamation + MsgBoxStyle.OKOnly, "")
             Exit Sub
         End If
-        MousePointer = 11
+        MousePointer = mpHourGlass
         If Not prepare_Communication(ActisysComPort) Then
             MsgBox1(t(586), MsgBoxStyle.Exclamation, "")
             domComDll_closeIr()
-            MousePointer = 0
+            MousePointer = mpDefault
             Exit Sub
         End If
         If Not seek_Device(CURRENT_DEVICE_TYPE, CURRENT_DEVICE_NUMBER, True) Then
             MsgBox1(t(77), MsgBoxStyle.Exclamation, "")
             domComDll_closeIr()
-            MousePointer = 0
+            MousePointer = mpDefault
             Exit Sub
         End If
 
@@ -164,7 +164,7 @@ cleanExit:
                 F.ShowDialog()
                 Pause(100)
                 F.Dispose() : F = Nothing
-                MousePointer = 0
+                MousePointer = mpDefault
                 Exit Sub
         End Select
 
@@ -177,13 +177,13 @@ cleanExit:
         End If
         MsgBox1(lString, MsgBoxStyle.Exclamation, "")
         domComDll_closeIr()
-        MousePointer = 0
+        MousePointer = mpDefault
     End Sub
 
     Private Sub btnService_Click(ByVal Sender As System.Object, ByVal e As EventArgs) Handles btnService.Click
-        MousePointer = 11
+        MousePointer = mpHourGlass
         serviceF.LoadForm()
-        MousePointer = 0
+        MousePointer = mpDefault
         serviceF.ShowDialog()
         Pause(50)
         serviceF.Dispose()
@@ -313,7 +313,7 @@ skipIt:
         Dim retain_name, sTemp As String
         Dim retain_idx, lFirstIdx As Integer
 
-        MousePointer = 11
+        MousePointer = mpHourGlass
         retain_name = ""
         retain_idx = 0
         lResultOK = False
@@ -400,7 +400,7 @@ skipIt:
         txtDevCnt.Text = "(" & lvDevices.Items.Count & ")" & ""
         lvDevices.EndUpdate()
         lvDevices.Visible = True
-        MousePointer = 0
+        MousePointer = mpDefault
 
     End Sub
 
@@ -713,11 +713,11 @@ skipIt:
                 ' ------------------------------------------------------------------------------
                 ' Open edit-dialogue and show it window modal.
                 ' ------------------------------------------------------------------------------
-                MousePointer = 11
+                MousePointer = mpHourGlass
                 editDevicesF.LoadForm()
                 ' Slots run from 0 to 199, so the slot fits the Byte that CInt2Byte returns.
                 editDevicesF.set_devID2edit(CInt2Byte(lIdx)) ' set access key of the device in the DB
-                MousePointer = 0
+                MousePointer = mpDefault
                 lDlgResult = editDevicesF.ShowDialog()
                 Pause(50)
                 editDevicesF.Dispose()
@@ -747,14 +747,14 @@ skipIt:
                 ReloadToDoList = True
             Case 8
                 If ELS_DBgetELSdevice(lIdx, lFType, lFVers, lFNm, state) <> 1 Then Exit Sub
-                MousePointer = 11
+                MousePointer = mpHourGlass
                 eventsF.LoadForm()
                 ' Tag and EVT_NeedsUpdate are set before LoadEventFiles and show_Evt.
                 eventsF.Tag = "evt"
                 eventsF.EVT_NeedsUpdate = True
                 eventsF.LoadEventFiles()
                 eventsF.show_Evt(lFType, lFVers, lFNm)
-                MousePointer = 0
+                MousePointer = mpDefault
                 eventsF.ShowDialog()
                 eventsF.Dispose()
         End Select
@@ -791,7 +791,7 @@ skipIt:
         Dim lResult As Byte
         Dim newDev As Boolean
         Dim lDlgResult As System.Windows.Forms.DialogResult
-        MousePointer = 11
+        MousePointer = mpHourGlass
         newDev = False
         ' 200 means the device is not in the database; ELS_DBnewDevice returns 200 when no slot is
         ' free.
@@ -799,7 +799,7 @@ skipIt:
         If newFKey = 200 Then
             newFKey = ELS_DBnewDevice(CURRENT_DEVICE_TYPE, CURRENT_DEVICE_NUMBER)
             If newFKey = 200 Then
-                MousePointer = 0
+                MousePointer = mpDefault
                 MsgBox1(t(115), MsgBoxStyle.Critical, "") ' The database file is full.
                 show_Devices()
                 Exit Function
@@ -1009,10 +1009,10 @@ skipIt:
         ' The list is reloaded in both branches, so a new device is shown even if the edit dialog
         ' is not opened.
         If MsgBox1(t(159), MsgBoxStyle.Exclamation Or MsgBoxStyle.YesNo, "[?]") = MsgBoxResult.Yes Then
-            MousePointer = 11
+            MousePointer = mpHourGlass
             editDevicesF.LoadForm()
             editDevicesF.set_devID2edit(CInt2Byte(newFKey)) ' set access key of the device in the DB
-            MousePointer = 0
+            MousePointer = mpDefault
             lDlgResult = editDevicesF.ShowDialog()
             Pause(50)
             editDevicesF.Dispose()
@@ -1050,24 +1050,24 @@ skipIt:
         Dim lResult As Byte
         Dim newDev As Boolean
         Dim lDlgResult As System.Windows.Forms.DialogResult
-        MousePointer = 11
+        MousePointer = mpHourGlass
         ' ------------------------------------------------------------------------------
         ' Find the device in the database.
         ' ------------------------------------------------------------------------------
         If PROTECTOR_getParameters(lAreaCode, lStartCode, lFuncCode, lFWVer, lHWVer, lDevMode, lUBatt) = 0 Then
-            MousePointer = 0
+            MousePointer = mpDefault
             MsgBox1(t(77), MsgBoxStyle.Exclamation, "") ' The device could not be addressed.
             show_Devices()
             Exit Sub
         End If
         If PROTECTOR_getDBMode(lACK) = 0 Then
-            MousePointer = 0
+            MousePointer = mpDefault
             MsgBox1(t(77), MsgBoxStyle.Exclamation, "") ' The device could not be addressed.
             show_Devices()
             Exit Sub
         End If
         If PROTECTOR_getDeviceFirmware(lFirmType, lFirmFunc, lFirmVer, lFirmMode) = 0 Then
-            MousePointer = 0
+            MousePointer = mpDefault
             MsgBox1(t(77), MsgBoxStyle.Exclamation, "") ' The device could not be addressed.
             show_Devices()
             Exit Sub
@@ -1081,7 +1081,7 @@ skipIt:
         If newFKey = 200 Then
             newFKey = ELS_DBnewDevice(CURRENT_DEVICE_TYPE, CURRENT_DEVICE_NUMBER)
             If newFKey = 200 Then
-                MousePointer = 0
+                MousePointer = mpDefault
                 MsgBox1(t(115), MsgBoxStyle.Critical, "") ' Database is full.
                 show_Devices()
                 Exit Sub
@@ -1153,13 +1153,13 @@ skipIt:
             ' before anything is read.
             If Not seek_Device(lSeekType, lNr4, True) Then
                 statusF.PowerOff()
-                MousePointer = 0
+                MousePointer = mpDefault
                 MsgBox1(t(77), MsgBoxStyle.Exclamation, "") ' The device could not be addressed.
                 show_Devices()
                 Exit Sub
             End If
             statusF.PowerOff()
-            MousePointer = 11
+            MousePointer = mpHourGlass
             Refresh()
             DoEvents()
 
@@ -1167,7 +1167,7 @@ skipIt:
             ' device's authorisations are never stored under this slot.
             If (CURRENT_DEVICE_TYPE <> lSeekType) Or (CURRENT_DEVICE_NUMBER <> lNr4) Then
                 MsgBox1(t(77), MsgBoxStyle.Exclamation, "") ' The device could not be addressed.
-                MousePointer = 0
+                MousePointer = mpDefault
                 show_Devices()
                 Exit Sub
             End If
@@ -1228,10 +1228,10 @@ skipIt:
         End If
         ' ------------------------------------------------------------------------------
         If MsgBox1(t(159), MsgBoxStyle.Exclamation Or MsgBoxStyle.YesNo, "[?]") = MsgBoxResult.Yes Then
-            MousePointer = 11
+            MousePointer = mpHourGlass
             editDevicesF.LoadForm()
             editDevicesF.set_devID2edit(CInt2Byte(newFKey)) ' set access key of the device in the DB
-            MousePointer = 0
+            MousePointer = mpDefault
             lDlgResult = editDevicesF.ShowDialog()
             Pause(50)
             editDevicesF.Dispose()
@@ -1269,24 +1269,24 @@ skipIt:
         Dim lResult As Byte
         Dim newDev As Boolean
         Dim lDlgResult As System.Windows.Forms.DialogResult
-        MousePointer = 11
+        MousePointer = mpHourGlass
         ' ------------------------------------------------------------------------------
         ' Find the device in the database.
         ' ------------------------------------------------------------------------------
         If PROTECTOR_getParameters(lAreaCode, lStartCode, lFuncCode, lFWVer, lHWVer, lDevMode, lUBatt) = 0 Then
-            MousePointer = 0
+            MousePointer = mpDefault
             MsgBox1(t(77), MsgBoxStyle.Exclamation, "") ' The device could not be addressed.
             show_Devices()
             Exit Sub
         End If
         If PROTECTOR_getDBMode(lACK) = 0 Then
-            MousePointer = 0
+            MousePointer = mpDefault
             MsgBox1(t(77), MsgBoxStyle.Exclamation, "") ' The device could not be addressed.
             show_Devices()
             Exit Sub
         End If
         If PROTECTOR_getDeviceFirmware(lFirmType, lFirmFunc, lFirmVer, lFirmMode) = 0 Then
-            MousePointer = 0
+            MousePointer = mpDefault
             MsgBox1(t(77), MsgBoxStyle.Exclamation, "") ' The device could not be addressed.
             show_Devices()
             Exit Sub
@@ -1300,7 +1300,7 @@ skipIt:
         If newFKey = 200 Then
             newFKey = ELS_DBnewDevice(CURRENT_DEVICE_TYPE, CURRENT_DEVICE_NUMBER)
             If newFKey = 200 Then
-                MousePointer = 0
+                MousePointer = mpDefault
                 MsgBox1(t(115), MsgBoxStyle.Critical, "") ' Database full.
                 show_Devices()
                 Exit Sub
@@ -1354,13 +1354,13 @@ skipIt:
             If Not newDev Then ELS_DBdelLocDev(newFKey) ' Delete Authorisations
             If Not seek_Device(lSeekType, lNr4, True) Then
                 statusF.PowerOff()
-                MousePointer = 0
+                MousePointer = mpDefault
                 MsgBox1(t(77), MsgBoxStyle.Exclamation, "") ' The device could not be addressed.
                 show_Devices()
                 Exit Sub
             End If
             statusF.PowerOff()
-            MousePointer = 11
+            MousePointer = mpHourGlass
             Refresh()
             DoEvents()
 
@@ -1368,7 +1368,7 @@ skipIt:
             ' one registered.
             If (CURRENT_DEVICE_TYPE <> lSeekType) Or (CURRENT_DEVICE_NUMBER <> lNr4) Then
                 MsgBox1(t(77), MsgBoxStyle.Exclamation, "") ' The device could not be addressed.
-                MousePointer = 0
+                MousePointer = mpDefault
                 show_Devices()
                 Exit Sub
             End If
@@ -1428,10 +1428,10 @@ skipIt:
         End If
         ' ------------------------------------------------------------------------------
         If MsgBox1(t(159), MsgBoxStyle.Exclamation Or MsgBoxStyle.YesNo, "[?]") = MsgBoxResult.Yes Then
-            MousePointer = 11
+            MousePointer = mpHourGlass
             editDevicesF.LoadForm()
             editDevicesF.set_devID2edit(CInt2Byte(newFKey)) ' set access key of the device in the DB
-            MousePointer = 0
+            MousePointer = mpDefault
             lDlgResult = editDevicesF.ShowDialog()
             Pause(50)
             editDevicesF.Dispose()

@@ -195,7 +195,7 @@ Partial Friend Class editDevicesF
         If ELS_DBgetELSdevice(ID2edit, DevType, dbID, DevDescrB, devTel) = 0 Then Exit Sub
         ' 11 is the hourglass and 0 the default pointer. The lists stay hidden while up to 3000
         ' slots are read.
-        MousePointer = 11
+        MousePointer = mpHourGlass
         LST_Access.Visible = False
         LST_NoAccess.Visible = False
         LST_Access.Items.Clear()
@@ -220,7 +220,7 @@ Partial Friend Class editDevicesF
         LST_NoAccess.Visible = True
         LAB_Access.Text = t(178) & " (" & LST_Access.Items.Count & ")" 'Device has Access to :
         LAB_NoAccess.Text = t(179) & " (" & LST_NoAccess.Items.Count & ")" 'Device has No Access to:
-        MousePointer = 0
+        MousePointer = mpDefault
     End Sub
     '
 	Public Sub set_devID2edit(ByVal ID As Byte)

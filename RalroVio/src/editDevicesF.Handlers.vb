@@ -22,11 +22,11 @@ Partial Friend Class editDevicesF
         Set(ByVal Value As Integer)
             FrmMousePtr = Value
             Select Case FrmMousePtr
-                Case 0
+                Case mpDefault
                     Me.Cursor = Cursors.Default
-                Case 11
+                Case mpHourGlass
                     Me.Cursor = Cursors.WaitCursor
-                Case 13
+                Case mpArrowHourGlass
                     Me.Cursor = Cursors.AppStarting 'Arbeitsmauszeiger
                 Case Else
                     Err.Raise(5)
@@ -349,7 +349,7 @@ Partial Friend Class editDevicesF
 			Exit Sub
 		End If
         ' The lists are hidden while items move so they do not repaint after each one.
-        MousePointer = 11
+        MousePointer = mpHourGlass
 		LST_Access.Visible = False
 		LST_NoAccess.Visible = False
 		' The list is walked from its end: RemoveAt then leaves the items still to check, and
@@ -366,7 +366,7 @@ Partial Friend Class editDevicesF
         ' The labels show the current number of entries in each list.
         LAB_Access.Text = t(178) & " (" & CStr(LST_Access.Items.Count) & ")"
         LAB_NoAccess.Text = t(179) & " (" & CStr(LST_NoAccess.Items.Count) & ")"
-        MousePointer = 0
+        MousePointer = mpDefault
         dataSaved = False
 		BUT_Save.Enabled = True
     End Sub
@@ -376,7 +376,7 @@ Partial Friend Class editDevicesF
 		If LST_Access.Items.Count < 1 Then
 			Exit Sub
 		End If
-        MousePointer = 11
+        MousePointer = mpHourGlass
 		LST_Access.Visible = False
 		LST_NoAccess.Visible = False
 		' Same move loop as BUT_Add_Click, in the other direction.
@@ -390,7 +390,7 @@ Partial Friend Class editDevicesF
 		LST_NoAccess.Visible = True
         LAB_Access.Text = t(178) & " (" & CStr(LST_Access.Items.Count) & ")"
         LAB_NoAccess.Text = t(179) & " (" & CStr(LST_NoAccess.Items.Count) & ")"
-        MousePointer = 0
+        MousePointer = mpDefault
         dataSaved = False
         BUT_Save.Enabled = True
     End Sub

@@ -24,9 +24,9 @@ Friend Class edittranspondersF
             FrmMousePtr = iPtr
 
             Select Case FrmMousePtr
-                Case 0 : Me.Cursor = Cursors.Default
-                Case 11 : Me.Cursor = Cursors.WaitCursor
-                Case 13 : Me.Cursor = Cursors.AppStarting
+                Case mpDefault : Me.Cursor = Cursors.Default
+                Case mpHourGlass : Me.Cursor = Cursors.WaitCursor
+                Case mpArrowHourGlass : Me.Cursor = Cursors.AppStarting
                 ' Only 0, 11 and 13 are accepted; any other value raises run-time error 5.
                 Case Else : Err.Raise(5)
             End Select
@@ -237,7 +237,7 @@ Friend Class edittranspondersF
         '
         ' ---- read devices
         '
-        MousePointer = 11
+        MousePointer = mpHourGlass
         LST_Access.Visible = False
         LST_NoAccess.Visible = False
 
@@ -275,7 +275,7 @@ Friend Class edittranspondersF
         LAB_Access.Text = t(178) & " (" & LST_Access.Items.Count & ")"
         LAB_NoAccess.Text = t(179) & " (" & LST_NoAccess.Items.Count & ")"
 
-        MousePointer = 0
+        MousePointer = mpDefault
     End Sub
     '
     ' ----------------- select all
@@ -446,7 +446,7 @@ Friend Class edittranspondersF
 
         If LST_NoAccess.Items.Count < 1 Then Exit Sub
 
-        MousePointer = 11
+        MousePointer = mpHourGlass
         LST_Access.Visible = False
         LST_NoAccess.Visible = False
 
@@ -468,7 +468,7 @@ Friend Class edittranspondersF
         LAB_Access.Text = t(178) & " (" & LST_Access.Items.Count & ")"
         LAB_NoAccess.Text = t(179) & " (" & LST_NoAccess.Items.Count & ")"
 
-        MousePointer = 0
+        MousePointer = mpDefault
 
         dataSaved2 = False
         BUT_Save.Enabled = True
@@ -482,7 +482,7 @@ Friend Class edittranspondersF
 
         If LST_Access.Items.Count < 1 Then Exit Sub
 
-        MousePointer = 11
+        MousePointer = mpHourGlass
         LST_Access.Visible = False
         LST_NoAccess.Visible = False
 
@@ -500,7 +500,7 @@ Friend Class edittranspondersF
         LAB_Access.Text = t(178) & " (" & LST_Access.Items.Count & ")"
         LAB_NoAccess.Text = t(179) & " (" & LST_NoAccess.Items.Count & ")"
 
-        MousePointer = 0
+        MousePointer = mpDefault
 
         dataSaved2 = False
         BUT_Save.Enabled = True
@@ -549,7 +549,7 @@ Friend Class edittranspondersF
 
         dev_name = New String(dllChr(0), 41)
         accesstimes = New String(dllChr(0), 21)
-        MousePointer = 11
+        MousePointer = mpHourGlass
 
         date_from = DTP_from.Value
         date_to = DTP_to.Value
@@ -641,7 +641,7 @@ Friend Class edittranspondersF
             Call MsgBox1(t(56) & vbCrLf & VB.Right("00" & to_day, 2) & "." & VB.Right("00" & to_month, 2) & ".20" & VB.Right("00" & to_year, 2) & " < " & VB.Right("00" & from_day, 2) & "." & VB.Right("00" & from_month, 2) & ".20" & VB.Right("00" & from_year, 2) & " !", MsgBoxStyle.Critical Or MsgBoxStyle.OKOnly, "[!]")
             dataSaved2 = False
             BUT_Save.Enabled = True
-            MousePointer = 0
+            MousePointer = mpDefault
             saving = False
             Exit Sub
         End If
@@ -716,7 +716,7 @@ Friend Class edittranspondersF
         PDA_log("DEV-CONF: " & cnt_right & " transponders stay unchanged (access) [0114]")
         PDA_log("DEV-CONF: " & cnt_none & " transponders without locking plan (no access) [0115]")
 
-        MousePointer = 0
+        MousePointer = mpDefault
         saving = False
         Me.show_trd()
         Me.show_dev()

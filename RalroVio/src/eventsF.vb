@@ -44,11 +44,11 @@ Friend Class eventsF
 		Set(ByVal Value As Integer)
 			FrmMousePtr = Value
 			Select Case FrmMousePtr
-				Case 0 'default
+				Case mpDefault 'default
 					Cursor = System.Windows.Forms.Cursors.Default
-				Case 11 'hourglass
+				Case mpHourGlass 'hourglass
 					Cursor = System.Windows.Forms.Cursors.WaitCursor
-				Case 13 'Appstarting
+				Case mpArrowHourGlass 'Appstarting
 					Cursor = System.Windows.Forms.Cursors.AppStarting
 				Case Else
 					Err.Raise(5)
@@ -95,9 +95,9 @@ Friend Class eventsF
 		End If
 
 		StatusBar(0)
-		MousePointer = 11
+		MousePointer = mpHourGlass
 		If Not prepare_Communication(ActisysComPort) Then
-			MousePointer = 0
+			MousePointer = mpDefault
 			Exit Sub
 		End If
 		seek_Device(EVT_CURRENT_DEVICE_TYPE, EVT_CURRENT_DEVICE_NUMBER, True)
@@ -123,7 +123,7 @@ Friend Class eventsF
 							' Every exit taken after writes have started ends with this all-zero
 							' call to ELS_DBwriteEvents.
 							Call ELS_DBwriteEvents(0, 0, 0, CStr(0), 0)
-							MousePointer = 0
+							MousePointer = mpDefault
 							Exit Sub
 						End If
 						Call ELS_DBwriteEvents(EVT_CURRENT_DEVICE_TYPE, EVT_CURRENT_DEVICE_NUMBER, o, Mid(teststr, 1, 80), retval)
@@ -139,7 +139,7 @@ Friend Class eventsF
 					Next
 					Call ELS_DBwriteEvents(0, 0, 0, CStr(0), 0)
 					cleanup_Communication()
-					MousePointer = 0
+					MousePointer = mpDefault
 					showEvents = True
 
 			Case 33, 34
@@ -192,7 +192,7 @@ Friend Class eventsF
 						MsgBox1(t(45), MsgBoxStyle.Critical)
 						cleanup_Communication()
 						Call ELS_DBwriteProtectorEvents(0, 0, 0, CStr(0), 0)
-						MousePointer = 0
+						MousePointer = mpDefault
 						Exit Sub
 					End If
 					Call ELS_DBwriteProtectorEvents(EVT_CURRENT_DEVICE_TYPE, EVT_CURRENT_DEVICE_NUMBER, o, Mid(teststr, 1, 100), retval)
@@ -211,7 +211,7 @@ Friend Class eventsF
 				End If
 				Call ELS_DBwriteProtectorEvents(0, 0, 0, CStr(0), 0)
 				cleanup_Communication()
-					MousePointer = 0
+					MousePointer = mpDefault
 					showEvents = True
 
 			Case 64, 65, 73, 75, 77, 79 ' all 5.xx-devices except ELS-Timer
@@ -259,7 +259,7 @@ Friend Class eventsF
 						MsgBox1(t(45), MsgBoxStyle.Critical)
 						cleanup_Communication()
 						Call ELS_DBwriteProtectorEvents(0, 0, 0, CStr(0), 0)
-						MousePointer = 0
+						MousePointer = mpDefault
 						Exit Sub
 					End If
 					Call ELS_DBwriteProtectorEvents(EVT_CURRENT_DEVICE_TYPE, EVT_CURRENT_DEVICE_NUMBER, o, Mid(teststr, 1, 100), retval)
@@ -275,13 +275,13 @@ Friend Class eventsF
 				End If
 				Call ELS_DBwriteProtectorEvents(0, 0, 0, CStr(0), 0)
 				cleanup_Communication()
-				MousePointer = 0
+				MousePointer = mpDefault
 				showEvents = True
 
 			' Unsupported types are not read, and nothing is written to the database.
 			Case Else
 				cleanup_Communication()
-				MousePointer = 0
+				MousePointer = mpDefault
 				MsgBox1(t(77), MsgBoxStyle.Exclamation)
 				DoEvents()
 				Exit Sub
@@ -489,7 +489,7 @@ Friend Class eventsF
 		' This placeholder is row 0 and is removed by RemoveAt(0) after decoding, so nothing may
 		' be inserted before it.
 		EventList.Items.Add("decoding...")
-		MousePointer = 11
+		MousePointer = mpHourGlass
 		Pause(20)
 		EventList.BeginUpdate()
 		' An empty xname means the caller has no display name. The stored device name is used, or
@@ -942,7 +942,7 @@ Friend Class eventsF
 			EventList.Items(cc).Focused = True
 		End If
 		EventList.EndUpdate()
-		MousePointer = 0
+		MousePointer = mpDefault
 		decodinginprogress = False
 
 		xSetFocus(EventList)
@@ -1124,7 +1124,7 @@ Friend Class eventsF
 		If TAB_busy Then Exit Sub
 		TAB_busy = True 'prevent re-entrant call by MenuAction
 
-		MousePointer = 11
+		MousePointer = mpHourGlass
 
 		TXT_DeviceName.Text = ""
 		lastDeviceName = "dfgfdgdfgd"
@@ -1236,7 +1236,7 @@ Friend Class eventsF
 				End If
 			Next
 		End If
-		MousePointer = 0
+		MousePointer = mpDefault
 		' Cleared only after a full rebuild, so an early exit leaves the next call free to
 		' rebuild.
 		EVT_NeedsUpdate = False
@@ -1554,7 +1554,7 @@ Friend Class eventsF
 			Exit Sub 'cancel button pressed
 		End If
 
-		MousePointer = 11
+		MousePointer = mpHourGlass
 
 		Try
 			oFileNumber = FreeFile()
@@ -1596,7 +1596,7 @@ Friend Class eventsF
 			MsgBox1(t(487) & vbCrLf & vbCrLf & FileName & vbCrLf & t(587) & ": " & Err.Number & " - " & excep.Message, MsgBoxStyle.Critical)
 		End Try
 
-		MousePointer = 0
+		MousePointer = mpDefault
 	End Sub
 
 

@@ -23,9 +23,9 @@ Public Class mainF
         Set(ByVal Value As Integer)
             FrmMousePtr = Value
             Select Case FrmMousePtr
-                Case 0 : Me.Cursor = System.Windows.Forms.Cursors.Default
-                Case 11 : Me.Cursor = System.Windows.Forms.Cursors.WaitCursor
-                Case 13 : Me.Cursor = System.Windows.Forms.Cursors.AppStarting
+                Case mpDefault : Me.Cursor = System.Windows.Forms.Cursors.Default
+                Case mpHourGlass : Me.Cursor = System.Windows.Forms.Cursors.WaitCursor
+                Case mpArrowHourGlass : Me.Cursor = System.Windows.Forms.Cursors.AppStarting
                 Case Else : Err.Raise(5)
             End Select
             Dim ctl As System.Windows.Forms.Control
@@ -87,7 +87,7 @@ Public Class mainF
         '---
         PIC_Management.Image = PIC_Management2.Image : PIC_Management.Refresh()
         '---
-        MousePointer = 11 : Sleep(200)
+        MousePointer = mpHourGlass : Sleep(200)
 
         ' The management dialog opens only after checkPassword succeeds. On failure the cursor is
         ' reset and the image is restored without opening anything.
@@ -95,7 +95,7 @@ Public Class mainF
             '---
             ELS_MOBILE.PasswordOK = True
             '---
-            managementF.LoadForm() : MousePointer = 0
+            managementF.LoadForm() : MousePointer = mpDefault
             managementF.ShowDialog() : Pause(50)
             managementF.Dispose()
             ' If the dialog asked for unloading, the application ends here without the exit
@@ -107,7 +107,7 @@ Public Class mainF
             End If
             If ReloadToDoList Then show_ToDo()
         Else
-            MousePointer = 0
+            MousePointer = mpDefault
         End If
         PIC_Management.Image = PIC_Management2.InitialImage
         TopMost = True : Pause(50) : TopMost = False 'Ensure that mainF will be shown on top
@@ -115,9 +115,9 @@ Public Class mainF
     '-----------------------------------------------------------------------------------
     Private Sub btnInfo_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnInfo.Click
         '---
-        MousePointer = 11
+        MousePointer = mpHourGlass
         '---
-        infoF.LoadForm() : MousePointer = 0
+        infoF.LoadForm() : MousePointer = mpDefault
         infoF.ShowDialog() : Pause(50)
         infoF.Dispose()
         TopMost = True : Pause(50) : TopMost = False 'Ensure that mainF will be shown on top
@@ -185,9 +185,9 @@ Public Class mainF
                 '-------------------------------------------------------------
                 'Get language from user
                 LANGUAGE = ""
-                MousePointer = 11
+                MousePointer = mpHourGlass
                 languageF.LoadForm()
-                MousePointer = 0
+                MousePointer = mpDefault
                 languageF.ShowDialog() : Sleep(50)
                 ' Cancelling the language dialog leaves LANGUAGE empty, and the application ends.
                 If LANGUAGE = "" Then GoTo Error_Routine
@@ -216,9 +216,9 @@ Public Class mainF
         '-------------------------------------------------------------
         'Open database
         '-------------------------------------------------------------
-        MousePointer = 11
+        MousePointer = mpHourGlass
         DLL_OpenDatabase(WorkingDir)
-        MousePointer = 0
+        MousePointer = mpDefault
         '-------------------------------------------------------------
         'Write DLL info
         '-------------------------------------------------------------
@@ -253,9 +253,9 @@ Public Class mainF
                 ' Declining the check ends the application, so an unchecked old database is never
                 ' used.
                 If answer <> MsgBoxResult.Yes Then GoTo Error_Routine
-                MousePointer = 11
+                MousePointer = mpHourGlass
                 InputData = Check_Database()
-                MousePointer = 0
+                MousePointer = mpDefault
                 If Not InputData Then GoTo Error_Routine
                 If LG_GR Then
                     RetVal = "Die Datenbank wurde erfolgreich überprüft."
@@ -343,18 +343,18 @@ Public Class mainF
                 If answer = MsgBoxResult.Yes Then
                     PDA_log("APP: User opened beam settings. Application will be shut down! [0003]")
                     splashF.Show() : splashF.BringToFront() : splashF.Refresh()
-                    MousePointer = 11
+                    MousePointer = mpHourGlass
                     DLL_CloseDatabase()
-                    MousePointer = 0
+                    MousePointer = mpDefault
                     MsgBox1(t(20), MsgBoxStyle.OkOnly, "")
                     GoTo Error_Routine
                 ElseIf answer = MsgBoxResult.No Then
                     PDA_log("APP: User did not open beam settings!? [0004]")
                     PDA_log("APP: IF YOU STILL ENCOUNTER PROBLEMS OPENING THE IR PORT TRY RESETTING YOUR PDA! [0005]")
                     splashF.Show() : splashF.BringToFront() : splashF.Refresh()
-                    MousePointer = 11
+                    MousePointer = mpHourGlass
                     DLL_CloseDatabase()
-                    MousePointer = 0
+                    MousePointer = mpDefault
                     GoTo Error_Routine
                 End If
             End If
@@ -398,7 +398,7 @@ Error_Routine:
         If Unloading Then Exit Sub
         ' A MousePointer above 0 means a wait cursor is set and work is still running. Closing is
         ' refused with a beep until the cursor is back at 0.
-        If MousePointer > 0 Then Beep() : e.Cancel = True : Exit Sub
+        If MousePointer > mpDefault Then Beep() : e.Cancel = True : Exit Sub
         TimerExit.Enabled = True : e.Cancel = True
     End Sub
     '-----------------------------------------------------------------------------------
@@ -420,7 +420,7 @@ Error_Routine:
             soltedorComDll_closeIr()
             '-----------------------------------------------------------------------------------
             PDA_log("APP: User shut down Application [0006]")
-            Me.Hide() : MousePointer = 11 : splashF.LAB_Loading.Text = ".........." 'Hide MainMenu
+            Me.Hide() : MousePointer = mpHourGlass : splashF.LAB_Loading.Text = ".........." 'Hide MainMenu
             splashF.Show() : splashF.BringToFront() : splashF.Refresh() : DoEvents()
             '-----------------------------------------------------------------------------------
             'Close Main Database and Archive Database
@@ -433,7 +433,7 @@ Error_Routine:
                 DLL_CloseDatabase()
             End If
             '-----------------------------------------------------------------------------------
-            splashF.Hide() : MousePointer = 0 : Me.Close() : Exit Sub
+            splashF.Hide() : MousePointer = mpDefault : Me.Close() : Exit Sub
         End If
     End Sub
     '-----------------------------------------------------------------------------------
@@ -461,8 +461,8 @@ Error_Routine:
     '-----------------------------------------------------------------------------------
     Private Sub OneButtonGo_Show()
         PIC_OneButtonGo.Image = PIC_OneButtonGo2.Image : PIC_OneButtonGo.Refresh()
-        MousePointer = 11 : Pause(200)
-        obgconfigF.LoadForm() : MousePointer = 0
+        MousePointer = mpHourGlass : Pause(200)
+        obgconfigF.LoadForm() : MousePointer = mpDefault
         obgconfigF.ShowDialog() : Pause(50)
         obgconfigF.Dispose()
         PIC_OneButtonGo.Image = PIC_OneButtonGo2.InitialImage
@@ -505,7 +505,7 @@ Error_Routine:
     '-----------------------------------------------------------------------------------
     Private Sub PcConnection_Show()
         PIC_PcConnection.Image = PIC_PcConnection2.Image : PIC_PcConnection.Refresh()
-        MousePointer = 11 : Pause(200)
+        MousePointer = mpHourGlass : Pause(200)
         ' In demo mode the PC connection dialog never opens. The image and cursor are restored
         ' before leaving.
         If DEMO_MODE Then
@@ -517,10 +517,10 @@ Error_Routine:
             End If
             MsgBox1(RetVal, MsgBoxStyle.Exclamation, "")
             PIC_PcConnection.Image = PIC_PcConnection2.InitialImage
-            MousePointer = 0
+            MousePointer = mpDefault
             Exit Sub
         End If
-        pcclientF.LoadForm() : MousePointer = 0
+        pcclientF.LoadForm() : MousePointer = mpDefault
         pcclientF.ShowDialog() : Pause(50)
         pcclientF.Dispose()
         ' The pending jobs are listed again after the dialog closes.
@@ -536,7 +536,7 @@ Error_Routine:
         Dim descr As String, filesize As String
         Dim i As Integer
         '---
-        MousePointer = 11
+        MousePointer = mpHourGlass
         ' The list stays hidden while it is filled and stays hidden when no job is found.
         LST_ToDo.Visible = False
         LST_ToDo.Items.Clear()
@@ -562,7 +562,7 @@ Error_Routine:
         Next i
         '---
         If LST_ToDo.Items.Count > 0 Then LST_ToDo.Visible = True
-        MousePointer = 0
+        MousePointer = mpDefault
     End Sub
     '-----------------------------------------------------------------------------------
     Private Sub LST_ToDo_MinMax()

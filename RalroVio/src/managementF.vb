@@ -13,11 +13,11 @@ Friend Class managementF
             Dim frmControl As Control
             FrmMousePtr = Value
             Select Case FrmMousePtr
-                Case 0
+                Case mpDefault
                     Me.Cursor = System.Windows.Forms.Cursors.Default
-                Case 11
+                Case mpHourGlass
                     Me.Cursor = System.Windows.Forms.Cursors.WaitCursor
-                Case 13
+                Case mpArrowHourGlass
                     Me.Cursor = System.Windows.Forms.Cursors.AppStarting
                 Case Else
                     ' Only 0, 11 and 13 are accepted; any other value raises error 5.
@@ -132,58 +132,58 @@ Friend Class managementF
         End If
         ' The wait cursor covers each LoadForm and is reset before ShowDialog, so the opened
         ' dialog starts with the default cursor.
-        MousePointer = 11
+        MousePointer = mpHourGlass
         ' Indexes follow the insertion order in LoadForm; reordering those items changes which
         ' dialog opens.
         Select Case LVI_Menu.FocusedItem.Index
             Case 0 'Timezones
                 timezonesF.Loadform()
-                MousePointer = 0
+                MousePointer = mpDefault
                 timezonesF.ShowDialog()
                 timezonesF.Dispose()
             Case 1 'Vacations
                 vacationsF.LoadForm()
-                MousePointer = 0
+                MousePointer = mpDefault
                 vacationsF.ShowDialog()
                 vacationsF.Dispose()
             Case 2 'Holidays
                 holidaysF.LoadForm()
-                MousePointer = 0
+                MousePointer = mpDefault
                 holidaysF.ShowDialog()
                 holidaysF.Dispose()
             Case 3 'Devices
                 devicesF.LoadForm()
-                MousePointer = 0
+                MousePointer = mpDefault
                 devicesF.ShowDialog()
                 devicesF.Dispose()
             Case 4 'transponders
-                MousePointer = 0
+                MousePointer = mpDefault
                 transpondersF.ShowDialog()
                 transpondersF.Dispose()
             Case 5 'Events
                 eventsF.LoadForm()
                 eventsF.SET_EVT_NeedsUpdate(True)
                 eventsF.Tag = "dev"
-                MousePointer = 0
+                MousePointer = mpDefault
                 eventsF.ShowDialog()
                 eventsF.Dispose()
             Case 6 'Users
                 userF.LoadForm()
-                MousePointer = 0
+                MousePointer = mpDefault
                 userF.ShowDialog()
                 userF.Dispose()
             Case 7 'System_data
                 systemF.LoadForm()
-                MousePointer = 0
+                MousePointer = mpDefault
                 systemF.ShowDialog()
                 systemF.Dispose()
             Case 8 ' Config
                 configF.LoadForm()
-                MousePointer = 0
+                MousePointer = mpDefault
                 configF.ShowDialog()
                 configF.Dispose()
             Case Else
-                MousePointer = 0
+                MousePointer = mpDefault
         End Select
         ' When Unloading is set, this menu closes with OK; otherwise toggling TopMost brings it
         ' back to the front.

@@ -19,11 +19,11 @@ Friend Class obgconfigF
             ' already stored.
             Select Case FrmMousePtr
 
-                Case 0 ' Default
+                Case mpDefault ' Default
                     Me.Cursor = System.Windows.Forms.Cursors.Default
-                Case 11 ' Hourglass
+                Case mpHourGlass ' Hourglass
                     Me.Cursor = System.Windows.Forms.Cursors.WaitCursor
-                Case 13 ' Arrow and hourglass
+                Case mpArrowHourGlass ' Arrow and hourglass
                     Me.Cursor = System.Windows.Forms.Cursors.AppStarting
 
                 Case Else
@@ -339,7 +339,7 @@ Friend Class obgconfigF
         PIC_OneButtonGo.Refresh()
 
         '++ELS4++
-        MousePointer = 11
+        MousePointer = mpHourGlass
         '--ELS4--
         Pause(200)
 
@@ -355,7 +355,7 @@ Friend Class obgconfigF
 
             ' InitialImage holds the unpressed picture and restores the button.
             PIC_OneButtonGo.Image = PIC_OneButtonGo2.InitialImage
-            MousePointer = 0
+            MousePointer = mpDefault
             Exit Sub
         End If
 
@@ -364,7 +364,7 @@ Friend Class obgconfigF
         '++ELS4++
         onebuttongoF.LoadForm()
         '--ELS4--
-        MousePointer = 0
+        MousePointer = mpDefault
         ' The cursor is reset first so the wait cursor does not stay during the child dialog.
         Dim i As System.Windows.Forms.DialogResult = onebuttongoF.ShowDialog
         'OK oder Cancel

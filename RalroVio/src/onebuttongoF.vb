@@ -25,11 +25,11 @@ Friend Class onebuttongoF
         Set(ByVal Value As Integer)
             FrmMousePtr = Value
             Select Case FrmMousePtr
-                Case 0
+                Case mpDefault
                     Me.Cursor = System.Windows.Forms.Cursors.Default
-                Case 11
+                Case mpHourGlass
                     Me.Cursor = System.Windows.Forms.Cursors.WaitCursor
-                Case 13
+                Case mpArrowHourGlass
                     Me.Cursor = System.Windows.Forms.Cursors.AppStarting
                 Case Else
                     Err.Raise(5)
@@ -174,9 +174,9 @@ Friend Class onebuttongoF
         Dim success As Boolean
         If FormShown Then Return
         FormShown = True
-        MousePointer = 13
+        MousePointer = mpArrowHourGlass
         success = OneButtonGo()
-        MousePointer = 0
+        MousePointer = mpDefault
         mainF.show_ToDo()
         If success Then Return
         DialogResult = System.Windows.Forms.DialogResult.Abort

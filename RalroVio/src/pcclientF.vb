@@ -12,11 +12,11 @@ Friend Class pcclientF
                         Dim o As System.Windows.Forms.Control
                         FrmMousePtr = Value
                         Select Case FrmMousePtr
-                                Case 0
+                                Case mpDefault
                                         Me.Cursor = System.Windows.Forms.Cursors.Default
-                                Case 11
+                                Case mpHourGlass
                                         Me.Cursor = System.Windows.Forms.Cursors.WaitCursor
-                                Case 13
+                                Case mpArrowHourGlass
                                         Me.Cursor = System.Windows.Forms.Cursors.AppStarting
                                 Case Else
                                         ' Only 0, 11 and 13 are accepted; the value is stored
@@ -60,20 +60,20 @@ Friend Class pcclientF
                 ' Closes any IR link still open before opening it, so openIr starts from a closed
                 ' port.
                 domComDll_closeIr()
-                MousePointer = 11
+                MousePointer = mpHourGlass
                 If ACTIVESYNC = False Then
                         ' A result other than 1 counts as failure: the user is told and the mode
                         ' is left before the timer starts.
                         If domComDll_openIr(PCcomPort) <> 1 Then
-                                ScreenMousePointer = 0
-                                MousePointer = 0
+                                ScreenMousePointer = mpDefault
+                                MousePointer = mpDefault
                                 MsgBox1(t(44), MsgBoxStyle.Critical, "")
                                 BUT_Back_Click(btnBack, New System.EventArgs())
                                 Exit Sub
                         End If
                 End If
-                ScreenMousePointer = 0
-                MousePointer = 0
+                ScreenMousePointer = mpDefault
+                MousePointer = mpDefault
                 TIM_Animation.Enabled = True
                 PDA_log("user: started PC client mode [0007]")
                 ' Demo mode keeps the animation and log but does not resume the PC client.

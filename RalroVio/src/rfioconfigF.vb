@@ -47,11 +47,11 @@ Friend Class rfioconfigF
         Set(ByVal Value As Integer)
             FrmMousePtr = Value
             Select Case FrmMousePtr
-                Case 0
+                Case mpDefault
                     Me.Cursor = Cursors.Default
-                Case 11 ' HOURGLASS
+                Case mpHourGlass ' HOURGLASS
                     Me.Cursor = Cursors.WaitCursor
-                Case 13
+                Case mpArrowHourGlass
                     Me.Cursor = Cursors.AppStarting
                 Case Else
                     Err.Raise(5)
@@ -320,7 +320,7 @@ Friend Class rfioconfigF
         SaveSetting(AppTitle, "Settings", "rfioconfigF_LastUsedDir", msCurrentDir)
 
         ' Every exit after this point resets the cursor through LoadIOConfig1.
-        MousePointer = 13
+        MousePointer = mpArrowHourGlass
         Pause(50)
 
         ' The working directory is restored here. msFil is a full path, so the file is still
@@ -364,7 +364,7 @@ no_succs_reading:
         MsgBox(msMsg, MsgBoxStyle.Exclamation)
 
 LoadIOConfig1:
-        MousePointer = 0
+        MousePointer = mpDefault
         Exit Sub
 
 ' Any runtime error is reported, then the cursor is reset through LoadIOConfig1.
@@ -408,7 +408,7 @@ ProcError:
         msCurrentDir = CurDir()
         SaveSetting(AppTitle, "Settings", "rfioconfigF_LastUsedDir", msCurrentDir)
 
-        MousePointer = 11
+        MousePointer = mpHourGlass
         Pause(50)
         ChDrive(VB.Left(WorkingDir0, 2))
         ChDir(WorkingDir0)
@@ -425,7 +425,7 @@ ProcError:
         FileClose(mnFilNum)
 
 Sicher_IOConfig_End:
-        MousePointer = 0
+        MousePointer = mpDefault
         Exit Sub
 
 ProcError:
@@ -1039,10 +1039,10 @@ Sicher_IOConfig_End:
     Private Sub cmdRead_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdRead.Click
         FrmBusy = True
 
-        MousePointer = 11
+        MousePointer = mpHourGlass
         Pause(50)
         WriteOrReadConfig(False)
-        MousePointer = 0
+        MousePointer = mpDefault
 
         FrmBusy = False
     End Sub
@@ -1052,10 +1052,10 @@ Sicher_IOConfig_End:
         '
         If Not CheckIOConfig() Then GoTo Send_IO_End
         '
-        MousePointer = 11
+        MousePointer = mpHourGlass
         Pause(50)
         WriteOrReadConfig(True)
-        MousePointer = 0
+        MousePointer = mpDefault
         '
 Send_IO_End:
         FrmBusy = False
@@ -1068,10 +1068,10 @@ Send_IO_End:
         '
         If Not CheckIOConfig() Then GoTo Send_IO_OK_End
         '
-        MousePointer = 11
+        MousePointer = mpHourGlass
         Pause(50)
         bRes = AssignIOConfig()
-        MousePointer = 0
+        MousePointer = mpDefault
         '
 Send_IO_OK_End:
         FrmBusy = False
@@ -1085,12 +1085,12 @@ Send_IO_OK_End:
 
     Private Sub rfioconfigF_Shown(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles MyBase.Shown
         FrmBusy = True
-        MousePointer = 11
+        MousePointer = mpHourGlass
         Pause(100)
         QueryIOConfig()
         '
         xSetFocus(cmdEsc)
-        MousePointer = 0
+        MousePointer = mpDefault
 
         FrmBusy = False
     End Sub

@@ -41,11 +41,11 @@ Friend Class systemF
         Set(ByVal Value As Integer)
             FrmMousePtr = Value
             Select Case FrmMousePtr
-                Case 0 ' default
+                Case mpDefault ' default
                     Cursor = System.Windows.Forms.Cursors.Default
-                Case 11 ' hourglass / waitcursor
+                Case mpHourGlass ' hourglass / waitcursor
                     Cursor = System.Windows.Forms.Cursors.WaitCursor
-                Case 13 ' appstarting
+                Case mpArrowHourGlass ' appstarting
                     Cursor = System.Windows.Forms.Cursors.AppStarting
                 Case Else
                     ' Only 0, 11 and 13 are accepted; any other value raises run-time error 5
@@ -247,7 +247,7 @@ Friend Class systemF
         If SaveFileDialog1.FileName.Equals("") Then SaveFileDialog1.FileName = WorkingDir & "test.db"
 
         If SaveFileDialog1.ShowDialog() = Windows.Forms.DialogResult.OK Then
-            MousePointer = 11
+            MousePointer = mpHourGlass
             splashF.Show()
             splashF.Refresh()
             ' The database is closed before its file is copied. It is not reopened here, and
@@ -258,13 +258,13 @@ Friend Class systemF
             Try
                 System.IO.File.Copy(WorkingDir & "ELSmobile.db", SaveFileDialog1.FileName, True)
             Catch ex As Exception
-                MousePointer = 0
+                MousePointer = mpDefault
                 Unloading = True
                 MsgBox1(ex.Message, MsgBoxStyle.Critical, "[!]")
                 DialogResult = Windows.Forms.DialogResult.OK 'hide systemF
                 Exit Sub
             End Try
-            MousePointer = 0
+            MousePointer = mpDefault
             Unloading = True
             MsgBox1(t(20), MsgBoxStyle.Information + MsgBoxStyle.OkOnly, "[!]")
             '----------------------- BE CAREFUL:: INSIDE THE USER FORM
@@ -281,7 +281,7 @@ Friend Class systemF
         If OpenFileDialog1.FileName.Equals("") Then OpenFileDialog1.FileName = WorkingDir & "test.db"
 
         If OpenFileDialog1.ShowDialog() = Windows.Forms.DialogResult.OK Then
-            MousePointer = 11
+            MousePointer = mpHourGlass
             splashF.Show()
             splashF.Refresh()
             ' Close before the live database file is overwritten below.
@@ -291,13 +291,13 @@ Friend Class systemF
             Try
                 System.IO.File.Copy(OpenFileDialog1.FileName, WorkingDir & "ELSmobile.db", True)
             Catch ex As Exception
-                MousePointer = 0
+                MousePointer = mpDefault
                 Unloading = True
                 MsgBox1(ex.Message, MsgBoxStyle.Critical, "[!]")
                 DialogResult = Windows.Forms.DialogResult.OK 'hide systemF
                 Exit Sub
             End Try
-            MousePointer = 0
+            MousePointer = mpDefault
             Unloading = True
             MsgBox1(t(20), MsgBoxStyle.Information + MsgBoxStyle.OkOnly, "[!]")
             '----------------------- BE CAREFUL:: INSIDE THE USER FORM
@@ -317,7 +317,7 @@ Friend Class systemF
         ' when both answers are Yes.
         If Rslt = MsgBoxResult.Yes Then Rslt = MsgBox1(t(482), MsgBoxStyle.YesNo, "[?]") 'now you can´t read data out of lab equipment
         If Rslt = MsgBoxResult.Yes Then
-            MousePointer = 11
+            MousePointer = mpHourGlass
             Pause(20) 'importent to
             '---------------------
             DB_resetDBToDefault()
@@ -328,7 +328,7 @@ Friend Class systemF
             splashF.Refresh()
             Call DLL_CloseDatabase()
 
-            MousePointer = 0
+            MousePointer = mpDefault
             Unloading = True
             '----------------------- BE CAREFUL:: INSIDE THE USER FORM 
             DialogResult = Windows.Forms.DialogResult.OK 'hide systemF

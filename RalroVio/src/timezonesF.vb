@@ -18,11 +18,11 @@ Friend Class timezonesF
 			FrmMousePtr = value
 			
 			Select Case FrmMousePtr
-				Case 0
+				Case mpDefault
 					Me.Cursor = System.Windows.Forms.Cursors.Default
-				Case 11
+				Case mpHourGlass
 					Me.Cursor = System.Windows.Forms.Cursors.WaitCursor
-				Case 13
+				Case mpArrowHourGlass
 					Me.Cursor = System.Windows.Forms.Cursors.AppStarting
 				Case Else
 					' Only 0, 11 and 13 are accepted; any other value raises error 5.
@@ -121,7 +121,7 @@ Friend Class timezonesF
 				LV = 1
 		End Select
 		editTimezonesF.LoadForm()
-		MousePointer = 0
+		MousePointer = mpDefault
 		editTimezonesF.selectTZ(LV)
 		If editTimezonesF.ShowDialog() = Windows.Forms.DialogResult.OK Then
 			show_timezones()
@@ -194,7 +194,7 @@ Friend Class timezonesF
 		TZdays(5) = t(126) & ": " '"Saturday"
 		TZdays(6) = t(127) & ": " '"Sunday"
 		
-		MousePointer = 11
+		MousePointer = mpHourGlass
 		TRE_Timezones.Visible = False
 		TRE_Timezones.Nodes.Clear()
 		
@@ -258,7 +258,7 @@ Friend Class timezonesF
 		
 		TRE_Timezones.Visible = True
 		TRE_Timezones.Focus()
-		MousePointer = 0
+		MousePointer = mpDefault
 	End Sub
 
 	Private Sub TRE_Timezones_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles TRE_Timezones.KeyDown

@@ -45,11 +45,11 @@ Friend Class transpondersF
             Dim Ctrl As System.Windows.Forms.Control
             FrmMousePtr = Value
             Select Case FrmMousePtr
-                Case 0
+                Case mpDefault
                     Me.Cursor = System.Windows.Forms.Cursors.Default
-                Case 11
+                Case mpHourGlass
                     Me.Cursor = System.Windows.Forms.Cursors.WaitCursor
-                Case 13
+                Case mpArrowHourGlass
                     Me.Cursor = System.Windows.Forms.Cursors.AppStarting
                 Case Else
                     Err.Raise(5)
@@ -92,13 +92,13 @@ Friend Class transpondersF
             Call MsgBox1(msg, MsgBoxStyle.Exclamation, "")
             Exit Sub
         End If
-        If MousePointer <> 0 Then
+        If MousePointer <> mpDefault Then
             Beep()
             Exit Sub
         End If
         ' 11 marks the form busy; the check above and FormClosing refuse to proceed while it is
         ' not 0.
-        MousePointer = 11
+        MousePointer = mpHourGlass
 
         Call PDA_log("DEV: user wants to add a transponder [0076]")
         Call PDA_suspendPCclient()
@@ -185,11 +185,11 @@ Friend Class transpondersF
             Call COMMUNICATIONS.cleanup_Communication()
         End If
 
-        MousePointer = 0
+        MousePointer = mpDefault
     End Sub
     Private Sub transpondersF_FormClosing(sender As Object, e As System.Windows.Forms.FormClosingEventArgs) Handles MyBase.FormClosing
         ' Closing is refused while a read or reload is in progress.
-        If MousePointer <> 0 Then
+        If MousePointer <> mpDefault Then
             Beep()
             e.Cancel = True
         Else
@@ -260,7 +260,7 @@ Friend Class transpondersF
         txtName = New String(dllChr(0), 21)
         txtVorname = New String(dllChr(0), 21)
 
-        MousePointer = 11
+        MousePointer = mpHourGlass
 
         selectedID = ""
         selectedIDx = 0
@@ -335,7 +335,7 @@ Friend Class transpondersF
 
         Me.TXT_TrdCnt.Text = "(" & Me.lvTransponders.Items.Count & ")"
 
-        MousePointer = 0
+        MousePointer = mpDefault
     End Sub
     Public Function Build_HR_LfdNr(pageX As String) As String
         Dim LfdNrResult, trdTypeChar As String
@@ -402,15 +402,15 @@ Friend Class transpondersF
             Select Case VB.Right("00000000" & Hex(Page1), 8)
                 Case "02FFFF00"
                     Call MsgBox1(t(202), MsgBoxStyle.Critical, "[!]")
-                    MousePointer = 0
+                    MousePointer = mpDefault
                     Exit Function
                 Case "03FFFF01"
                     Call MsgBox1(t(201), MsgBoxStyle.Critical, "[!]")
-                    MousePointer = 0
+                    MousePointer = mpDefault
                     Exit Function
                 Case "0747509E"
                     Call MsgBox1(t(580), MsgBoxStyle.Critical, "[!]")
-                    MousePointer = 0
+                    MousePointer = mpDefault
                     Exit Function
             End Select
 
@@ -425,7 +425,7 @@ Friend Class transpondersF
                 checksumTest = (CInt(trdAuthData(0)) + trdAuthData(1) + trdAuthData(2)) And &HFF
                 If checksumTest = trdAuthData(3) Then
                     Call MsgBox1(t(205), MsgBoxStyle.Critical, "[!]")
-                    MousePointer = 0
+                    MousePointer = mpDefault
                     Exit Function
                 End If
             End If
@@ -438,7 +438,7 @@ Friend Class transpondersF
             '   Transponder noch NICHT in DB eingetragen, oder als gelöscht aufgezeichnet
             trdID = ELS_DBnewTransponder(trdType, trdNum)
             If trdID = 3000 Then
-                MousePointer = 0
+                MousePointer = mpDefault
                 Call MsgBox1(t(115), MsgBoxStyle.Critical, "[!]")
                 Exit Function
             End If
