@@ -5,8 +5,8 @@ Module FUNCTIONS1
     Public Const TIMER_DONE As Integer = 2
 
     Dim ScrMousePtr As Integer
-    Dim aa As Integer
-    Dim ab As Integer
+    Dim pauseMsec As Integer
+    Dim pauseStart As Integer
 
     Property ScreenMousePointer() As Integer
         Get
@@ -30,16 +30,16 @@ Module FUNCTIONS1
     End Property
 
     Public Sub Pause(ByVal msec As Integer)
-        Dim savedStart As Integer = ab
-        Dim savedMsec As Integer = aa
+        Dim savedStart As Integer = pauseStart
+        Dim savedMsec As Integer = pauseMsec
         Call PauseTimer(msec, TIMER_START)
         ' DoEvents keeps the UI responsive during the busy wait. The start time lives in module
         ' fields, so the caller's values are saved and restored around a Pause called from an event handler.
         Do Until (PauseTimer(0, TIMER_DONE))
             Call DoEvents()
         Loop
-        ab = savedStart
-        aa = savedMsec
+        pauseStart = savedStart
+        pauseMsec = savedMsec
     End Sub
 
     Private Function PauseTimer(ByVal msec As Integer, ByVal mode As Integer) As Boolean
@@ -47,14 +47,14 @@ Module FUNCTIONS1
 
         Select Case mode
             Case TIMER_START
-                ab = GetTickCount()
-                aa = msec
+                pauseStart = GetTickCount()
+                pauseMsec = msec
             Case TIMER_DONE
                 t2 = GetTickCount()
                 ' A tick count below the start means the counter wrapped, so the pause ends early
                 ' instead of looping on a negative difference.
-                If (ab > t2) OrElse (t2 - ab >= aa) Then
-                    aa = 0
+                If (pauseStart > t2) OrElse (t2 - pauseStart >= pauseMsec) Then
+                    pauseMsec = 0
                     Return True
                 End If
         End Select
