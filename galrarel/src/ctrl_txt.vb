@@ -121,50 +121,50 @@ Error99:
     Private Function checkDate(ByVal d As String, ByRef dx As String) As Boolean
         On Error GoTo Error99
         Dim ok As Boolean
-        Dim d1 As Integer, y1 As Integer, y2 As Integer
-        Dim m1 As Integer
+        Dim dayNum As Integer, yearNum As Integer, monthNum As Integer
+        Dim century As Integer
         Dim x() As String
         ' DateString is month-day-year with dashes, so the month is at position 1, the day at 4
         ' and the year at 7. These fill in any parts the user leaves out, so "5" keeps the current
         ' month and year.
         dx = DateString
-        d1 = Val(Mid(dx, 4, 2))
-        y2 = Val(Mid(dx, 1, 2))
-        y1 = Val(Mid(dx, 7, 4))
+        dayNum = Val(Mid(dx, 4, 2))
+        monthNum = Val(Mid(dx, 1, 2))
+        yearNum = Val(Mid(dx, 7, 4))
         x = Split(d, ".")
         Select Case UBound(x)
-            Case 0 : d1 = x(0)
-            Case 1 : d1 = x(0) : y2 = x(1)
-            Case 2 : d1 = x(0) : y2 = x(1) : y1 = x(2)
+            Case 0 : dayNum = x(0)
+            Case 1 : dayNum = x(0) : monthNum = x(1)
+            Case 2 : dayNum = x(0) : monthNum = x(1) : yearNum = x(2)
         End Select
         ' A one- or two-digit year takes the current century. The first two digits of today's year
         ' times 100 are added, so 7 becomes 2007 when the year begins with 20.
-        If y1 < 100 Then
-            m1 = Val(Mid(dx, 7, 2)) * 100
-            y1 = y1 + m1
+        If yearNum < 100 Then
+            century = Val(Mid(dx, 7, 2)) * 100
+            yearNum = yearNum + century
         End If
-        ok = IsSchaltjahr(y1)
-        Select Case y2
+        ok = IsSchaltjahr(yearNum)
+        Select Case monthNum
             Case 2
-                Select Case d1
+                Select Case dayNum
                     ' A VB True converts to -1, so -(ok = True) adds 1 and February allows day 29
-                    ' whenever IsSchaltjahr(y1) returned True.
+                    ' whenever IsSchaltjahr(yearNum) returned True.
                     Case 1 To 28 + -(ok = True)
                     Case Else : Exit Function
                 End Select
             Case 4, 6, 9, 11
-                Select Case d1
+                Select Case dayNum
                     Case 1 To 30
                     Case Else : Exit Function
                 End Select
             Case 1, 3, 5, 7, 8, 10, 12
-                Select Case d1
+                Select Case dayNum
                     Case 1 To 31
                     Case Else : Exit Function
                 End Select
             Case Else : Exit Function
         End Select
-        dx = str0(d1, 2) & "." & str0(y2, 2) & "." & str0(y1, 4)
+        dx = str0(dayNum, 2) & "." & str0(monthNum, 2) & "." & str0(yearNum, 4)
         checkDate = True
 Exit99:
         Exit Function
