@@ -331,7 +331,7 @@ Public Class ctrl_lst
 	Public Sub New()
 		MyBase.New()
 		lstToolTip = ""
-		lst1DefBackColor = System.Drawing.ColorTranslator.FromOle(15794175)
+		lst1DefBackColor = System.Drawing.ColorTranslator.FromOle(vbWhiteYellow)
 		lst1EditBackColor = System.Drawing.SystemColors.Window
 		EditBackColor = lst1EditBackColor
 		' The control starts in the unfocused colour until it gets focus.

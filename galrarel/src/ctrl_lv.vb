@@ -22,7 +22,7 @@ Public Class ctrl_lv
     Private lvColumnSorter As ListViewItemComparer
     Private xData As DataObject
 
-    Private lvDefBackColor As System.Drawing.Color = ColorTranslator.FromOle(15794175) 'CONTAINER_BACK
+    Private lvDefBackColor As System.Drawing.Color = ColorTranslator.FromOle(vbWhiteYellow)
     Private lvEditBackColor As Drawing.Color = Drawing.SystemColors.Window
     Private lvKey As String
     Private KeybWaitTime As Integer

@@ -27,7 +27,7 @@ Public Class ctrl_tv
     Private tvToolTip As String = ""
     Private tvNodeSorter As TreeViewNodeComparer
 
-    Private tvDefBackColor As Color = System.Drawing.ColorTranslator.FromOle(15794175)
+    Private tvDefBackColor As Color = System.Drawing.ColorTranslator.FromOle(vbWhiteYellow)
     Private tvEditBackColor As Color = System.Drawing.SystemColors.Window
 
     Private tvMouseX As Integer

@@ -28,7 +28,7 @@ Public Class ctrl_txt
     ''' parse.
     ''' </summary>
     Private txt1Array() As Integer
-    Private txt1DefBackColor As System.Drawing.Color = System.Drawing.ColorTranslator.FromOle(&HF0FFFF)
+    Private txt1DefBackColor As System.Drawing.Color = System.Drawing.ColorTranslator.FromOle(vbWhiteYellow)
     Private txt1EditBackColor As System.Drawing.Color = System.Drawing.SystemColors.Window
     Private txt1DefForeColor As System.Drawing.Color = System.Drawing.SystemColors.WindowText
     Private txt1ErrorForeColor As System.Drawing.Color = System.Drawing.Color.Red
