@@ -32,10 +32,10 @@ Public Class ctrl_lst
 		Static xTimer_Elapse As Integer
 		Dim xT1 As Integer
 		Select Case mode
-			Case 1
+			Case TIMER_START
 				xTimer_Start = GetTickCount()
 				xTimer_Elapse = msec
-			Case 2
+			Case TIMER_DONE
 				xT1 = GetTickCount()
 				' A start value above the current tick is treated as already elapsed, so a wrapped
 				' counter cannot keep the wait going forever.
@@ -67,7 +67,7 @@ Public Class ctrl_lst
 		xCursor = System.Windows.Forms.Cursor.Current
 		' Armed before the copy so the busy cursor stays up at least 300 ms in total, however
 		' short the copy is.
-		xTimer_Pause(300, 1)
+		xTimer_Pause(300, TIMER_START)
 		System.Windows.Forms.Cursor.Current = System.Windows.Forms.Cursors.AppStarting
 		TextClip = ""
 		For I = 0 To xCount - 1
@@ -86,7 +86,7 @@ Public Class ctrl_lst
 		Clipboard.SetText(TextClip & vbNewLine)
 		' DoEvents keeps the form responsive while waiting and can deliver further key events
 		' here.
-		Do While Not xTimer_Pause(0, 2)
+		Do While Not xTimer_Pause(0, TIMER_DONE)
 			System.Windows.Forms.Application.DoEvents()
 		Loop 
 		System.Windows.Forms.Cursor.Current = xCursor

@@ -56,7 +56,7 @@ Public Class ctrl_lv
         If lvRightButton Then lvRightButton = False
         ' Stamps the time of this click. MouseUp raises a click after a rectangle selection only
         ' if 200 ms have passed since then, so one gesture does not report two clicks.
-        xTimer_Click(200, 1) 'KEYB
+        xTimer_Click(200, TIMER_START) 'KEYB
     End Sub
 
 
@@ -640,7 +640,7 @@ ERR_ITEM:
         ' fast arrow-key movement gives a single click once it pauses.
         If e.Item Is FocusedItem Then
             lvClickDone = False
-            xTimer_Keyb(KeybWaitTime + 30, 1)
+            xTimer_Keyb(KeybWaitTime + 30, TIMER_START)
             Timer_Keyb.Interval = 10 'KEYB
             Timer_Keyb.Enabled = True 'KEYB
         Else
@@ -806,7 +806,7 @@ ERR_OLEDROP:
         lvMouseDown = False
         If MouseRectangleSelected Then
             MouseRectangleSelected = False
-            If xTimer_Click(0, 2) Then
+            If xTimer_Click(0, TIMER_DONE) Then
                 lvShiftOnMouseDown = True
                 lv_ClickX()
             End If
@@ -834,7 +834,7 @@ ERR_OLEDROP:
         System.Windows.Forms.Cursor.Current = Cursors.AppStarting
         ' The AppStarting cursor stays for at least 300 ms. The loop at the end keeps messages
         ' flowing until that time has passed.
-        xTimer_Pause(300, 1)
+        xTimer_Pause(300, TIMER_START)
         Dim Delim As String
         Dim Items As System.Windows.Forms.ListView.SelectedListViewItemCollection
         If untereinander Then
@@ -883,7 +883,7 @@ ERR_OLEDROP:
             Clipboard.Clear()
             Clipboard.SetText(x.ToString)
         End If
-        Do Until xTimer_Pause(0, 2)
+        Do Until xTimer_Pause(0, TIMER_DONE)
             Application.DoEvents()
         Loop
         System.Windows.Forms.Cursor.Current = lv_Cursor
@@ -1028,10 +1028,10 @@ ERR_OLEDROP:
         Dim x As Integer
         Dim z As Boolean
         Select Case mode
-            Case 1
+            Case TIMER_START
                 ClickX1 = ConstsAndFunctions.GetTickCount
                 MyTimerValue3 = msec
-            Case 2
+            Case TIMER_DONE
                 x = ConstsAndFunctions.GetTickCount
                 ' A start count later than the current count is treated as elapsed. After a check
                 ' succeeds, the wait drops to 0, so later checks stay True until mode 1 starts it
@@ -1053,10 +1053,10 @@ ERR_OLEDROP:
         Dim x As Integer
         Dim z As Boolean
         Select Case mode
-            Case 1
+            Case TIMER_START
                 PauseTimerCounter1 = ConstsAndFunctions.GetTickCount
                 MyTimerValue4 = msec
-            Case 2
+            Case TIMER_DONE
                 x = ConstsAndFunctions.GetTickCount
                 If (PauseTimerCounter1 > x) Or ((x - PauseTimerCounter1) >= MyTimerValue4) Then
                     MyTimerValue4 = 0
@@ -1075,10 +1075,10 @@ ERR_OLEDROP:
         Dim x As Integer
         Dim z As Boolean
         Select Case mode
-            Case 1
+            Case TIMER_START
                 timKeyb = ConstsAndFunctions.GetTickCount
                 Timer_KeybMseconds = msec
-            Case 2
+            Case TIMER_DONE
                 x = ConstsAndFunctions.GetTickCount
                 If (timKeyb > x) Or ((x - timKeyb) >= Timer_KeybMseconds) Then
                     Timer_KeybMseconds = 0
@@ -1090,7 +1090,7 @@ ERR_OLEDROP:
 
 
     Private Sub Timer_Keyb_Tick(ByVal sender As Object, ByVal e As System.EventArgs) Handles Timer_Keyb.Tick
-        If xTimer_Keyb(0, 2) = False Then Exit Sub
+        If xTimer_Keyb(0, TIMER_DONE) = False Then Exit Sub
         Timer_Keyb.Enabled = False
         If lvClickDone = False Then
             If lvMouseDown = False Then lv_ClickX()

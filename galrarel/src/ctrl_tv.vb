@@ -160,7 +160,7 @@ Public Class ctrl_tv
         tvMouseClicked = True
         ' Timer1 raises ClickX 40 msec later. If AfterSelect runs first, it clears tvMouseClicked
         ' and the tick raises nothing.
-        xTimer1(40, 1)
+        xTimer1(40, TIMER_START)
         Timer1.Interval = 10
         Timer1.Enabled = True
     End Sub
@@ -223,7 +223,7 @@ Public Class ctrl_tv
         ' Each keyboard selection restarts this wait, so holding an arrow key raises ClickX only
         ' for the node that stays selected for KeybWaitValue msec. Timer2 only polls every 10
         ' msec.
-        xTimer2(KeybWaitValue, 1)
+        xTimer2(KeybWaitValue, TIMER_START)
         Timer2.Interval = 10
         Timer2.Enabled = True
     End Sub
@@ -366,10 +366,10 @@ Public Class ctrl_tv
         Dim xTime As Integer
         Dim xRet As Boolean
         Select Case mode
-            Case 1
+            Case TIMER_START
                 tvTimerStart1 = GetTickCount()
                 tvTimerMsec1 = msec
-            Case 2
+            Case TIMER_DONE
                 xTime = GetTickCount()
                 ' Elapsed once msec have passed since mode 1, or when the start lies after the
                 ' current count. Example: started at 1000 with msec 300, a call at 1200 returns
@@ -391,10 +391,10 @@ Public Class ctrl_tv
         Dim xTime As Integer
         Dim xRet As Boolean
         Select Case mode
-            Case 1
+            Case TIMER_START
                 xTimerStart1 = GetTickCount()
                 xTimerMsec1 = msec
-            Case 2
+            Case TIMER_DONE
                 xTime = GetTickCount()
                 ' Same elapsed test as PauseTimer.
                 If xTimerStart1 > xTime Or xTime - xTimerStart1 >= xTimerMsec1 Then
@@ -412,10 +412,10 @@ Public Class ctrl_tv
         Dim xTime As Integer
         Dim xRet As Boolean
         Select Case mode
-            Case 1
+            Case TIMER_START
                 xTimerStart2 = GetTickCount()
                 xTimerMsec2 = msec
-            Case 2
+            Case TIMER_DONE
                 xTime = GetTickCount()
                 If xTimerStart2 > xTime Or xTime - xTimerStart2 >= xTimerMsec2 Then
                     xTimerMsec2 = 0
@@ -432,10 +432,10 @@ Public Class ctrl_tv
         Dim xTime As Integer
         Dim xRet As Boolean
         Select Case mode
-            Case 1
+            Case TIMER_START
                 xTimerStart3 = GetTickCount()
                 xTimerMsec3 = msec
-            Case 2
+            Case TIMER_DONE
                 xTime = GetTickCount()
                 If xTimerStart3 > xTime Or xTime - xTimerStart3 >= xTimerMsec3 Then
                     xTimerMsec3 = 0
@@ -548,7 +548,7 @@ ErrorHandler:
                     If Not tvMakeVisibleNode Is Nothing Then
                         ' The neighbour is scrolled into view 130 msec later, which paces
                         ' scrolling while the cursor rests at an edge.
-                        xTimer3(130, 1)
+                        xTimer3(130, TIMER_START)
                         Timer3.Interval = 10
                         Timer3.Enabled = True
                     End If
@@ -741,7 +741,7 @@ ErrorHandler:
         ' Shows the AppStarting cursor for at least 300 msec while pumping messages, then restores
         ' the previous cursor.
         iPtr = ScreenMousePointer
-        PauseTimer(300, 1)
+        PauseTimer(300, TIMER_START)
         ScreenMousePointer = 13
         If untereinander Then
             sep = vbCrLf
@@ -773,7 +773,7 @@ ErrorHandler:
         End If
 
 
-        Do While Not PauseTimer(0, 2)
+        Do While Not PauseTimer(0, TIMER_DONE)
             Application.DoEvents()
         Loop
 
@@ -882,7 +882,7 @@ ErrorHandler:
     '-----------------------------------------------------------------------
     Private Sub Timer1_Tick(ByVal sender As Object, ByVal e As System.EventArgs) Handles Timer1.Tick
         ' process the click event
-        If xTimer1(0, 2) Then
+        If xTimer1(0, TIMER_DONE) Then
             Timer1.Enabled = False
             If tvMouseClicked Then
                 tv_ClickX()
@@ -892,7 +892,7 @@ ErrorHandler:
 
     Private Sub Timer2_Tick(ByVal sender As Object, ByVal e As System.EventArgs) Handles Timer2.Tick
         ' process the select event
-        If xTimer2(0, 2) Then
+        If xTimer2(0, TIMER_DONE) Then
             Timer2.Enabled = False
             ' Raised only if no click happened during the wait and no mouse button is held.
             If Not tvClickDone Then
@@ -904,7 +904,7 @@ ErrorHandler:
     End Sub
 
     Private Sub Timer3_Tick(ByVal sender As Object, ByVal e As System.EventArgs) Handles Timer3.Tick
-        If xTimer3(0, 2) Then
+        If xTimer3(0, TIMER_DONE) Then
             Timer3.Enabled = False
             If Not tvMakeVisibleNode Is Nothing Then
                 tvMakeVisibleNode.EnsureVisible()
