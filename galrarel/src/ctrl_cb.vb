@@ -67,7 +67,7 @@ Public Event KeyUpX(ByVal KeyCode As Integer, ByVal Shift As Integer)
 
 	Private Sub cb_MouseMove(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles MyBase.MouseMove
 		If cb1HasFocus Then
-			With CType(Me, System.Windows.Forms.ComboBox)
+			With Me
 				If System.Drawing.ColorTranslator.ToOle(.BackColor) <> System.Drawing.ColorTranslator.ToOle(cb1EditBackColor) Then
 					.BackColor = cb1EditBackColor
 				End If
@@ -139,7 +139,7 @@ Public Event KeyUpX(ByVal KeyCode As Integer, ByVal Shift As Integer)
             If xIndex < 0 Or xIndex >= Items.Count Then
                 List = ""
             Else
-                List = GetItemString(CType(Me, Control), xIndex)
+                List = GetItemString(Me, xIndex)
             End If
         End Get
     End Property
@@ -165,12 +165,12 @@ Public Event KeyUpX(ByVal KeyCode As Integer, ByVal Shift As Integer)
             If xIndex < 0 Or xIndex >= Items.Count Then
                 ItemData = 0
             Else
-                ItemData = GetItemData(CType(Me, Control), xIndex)
+                ItemData = GetItemData(Me, xIndex)
             End If
         End Get
         Set(ByVal Value As Integer)
             If xIndex < 0 Or xIndex >= Items.Count Then Exit Property
-            SetItemData(CType(Me, Control), xIndex, Value)
+            SetItemData(Me, xIndex, Value)
         End Set
     End Property
     Public ReadOnly Property ListCount() As Integer

@@ -336,8 +336,7 @@ Error99:
 	End Property
     Public Property EditBackColor() As System.Drawing.Color
         Get
-            Dim tmp As System.Drawing.Color = txt1EditBackColor
-            EditBackColor = tmp
+            Return txt1EditBackColor
         End Get
         Set(ByVal Value As System.Drawing.Color)
             txt1EditBackColor = Value
@@ -346,8 +345,7 @@ Error99:
 
     Public Property ErrorForeColor() As System.Drawing.Color
         Get
-            Dim tmp As System.Drawing.Color = txt1ErrorForeColor
-            ErrorForeColor = tmp
+            Return txt1ErrorForeColor
         End Get
         Set(ByVal Value As System.Drawing.Color)
             txt1ErrorForeColor = Value
@@ -355,8 +353,7 @@ Error99:
     End Property
     Public Property AutoFocus() As Boolean
         Get
-            Dim tmp As Boolean = txt1AutoFocus
-            AutoFocus = tmp
+            Return txt1AutoFocus
         End Get
         Set(ByVal Value As Boolean)
             txt1AutoFocus = Value
@@ -442,8 +439,7 @@ Error99:
     End Function
     Public Property KeyCheck() As KeyCheckEnum
         Get
-            Dim tmp As KeyCheckEnum = txt1KeyCheck
-            KeyCheck = tmp
+            Return txt1KeyCheck
         End Get
         Set(ByVal Value As KeyCheckEnum)
             txt1KeyCheck = Value
@@ -451,8 +447,7 @@ Error99:
     End Property
     Public Property MinValue() As Integer
         Get
-            Dim tmp As Integer = txt1MinValue
-            MinValue = tmp
+            Return txt1MinValue
         End Get
         Set(ByVal Value As Integer)
             ' Each setter ignores a value that crosses the other limit. From 0 and 0, setting
@@ -463,8 +458,7 @@ Error99:
     End Property
     Public Property MaxValue() As Integer
         Get
-            Dim tmp As Integer = txt1MaxValue
-            MaxValue = tmp
+            Return txt1MaxValue
         End Get
         Set(ByVal Value As Integer)
             If Value < txt1MinValue Then Exit Property
@@ -474,8 +468,7 @@ Error99:
 
     Public Property HexLength() As Integer
         Get
-            Dim tmp As Integer = txt1HexLength
-            HexLength = tmp
+            Return txt1HexLength
         End Get
         Set(ByVal Value As Integer)
             ' 0 means no padding; 8 is the number of hex digits in a 32-bit value.
@@ -525,8 +518,7 @@ Error99:
     End Property
     Public Property TrimText() As Boolean
         Get
-            Dim tmp As Boolean = txt1TrimText
-            TrimText = tmp
+            Return txt1TrimText
         End Get
         Set(ByVal Value As Boolean)
             txt1TrimText = Value
@@ -534,8 +526,7 @@ Error99:
     End Property
     Public Property ToolTipText() As String
         Get
-            Dim tmp As String = txtToolTip
-            ToolTipText = tmp
+            Return txtToolTip
         End Get
         Set(ByVal Value As String)
             txtToolTip = Value

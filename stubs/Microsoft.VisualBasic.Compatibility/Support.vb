@@ -54,7 +54,7 @@ Namespace Microsoft.VisualBasic.Compatibility.VB6
     Public Function GetItemString(ByVal ctl As Control, ByVal index As Integer) As String
       Dim items As IList = ItemsOf(ctl)
       If index < 0 OrElse index >= items.Count Then Return ""
-      Return CStr(items(index).ToString())
+      Return items(index).ToString()
     End Function
 
     ''' <summary>The ItemData of item index; 0 for no item or an item without data.</summary>
