@@ -1105,10 +1105,10 @@ Friend Class eventsF
 
 		Dim Thelper As String
 		Dim retnr As Byte
-		Dim outstr As String
+		Dim devNumHex As String
 
 		Dim DevID As Integer
-		Dim microdelay As Integer
+		Dim entryPos As Integer
 
 		Const COUNT_TYPES As Short = 20 ' currently max. 20 different Types
 
@@ -1142,20 +1142,20 @@ Friend Class eventsF
 			' Scanning stops at the first empty type list, so lists after it are never shown.
 			If retnr = 0 Then Exit For
 
-			Dim impulskontrolle As String
+			Dim typeHex As String
 
 			For j = 0 To retnr - 1
 				' One-based start of entry j in the five-byte layout; for example, entry 2 starts
 				' at 11.
-				microdelay = 5 * j + 1
+				entryPos = 5 * j + 1
 
 				'Sub-menu
-				impulskontrolle = hex0(dllMID(Thelper, microdelay), 2)
-				outstr = hex0(dllMID(Thelper, microdelay + 1), 2) +
-				                                  hex0(dllMID(Thelper, microdelay + 2), 2) +
-				                                  hex0(dllMID(Thelper, microdelay + 3), 2) +
-				                                  hex0(dllMID(Thelper, microdelay + 4), 2)
-				TypID = valHexStrB(impulskontrolle)
+				typeHex = hex0(dllMID(Thelper, entryPos), 2)
+				devNumHex = hex0(dllMID(Thelper, entryPos + 1), 2) +
+				                                  hex0(dllMID(Thelper, entryPos + 2), 2) +
+				                                  hex0(dllMID(Thelper, entryPos + 3), 2) +
+				                                  hex0(dllMID(Thelper, entryPos + 4), 2)
+				TypID = valHexStrB(typeHex)
 				Select Case TypID
 					Case 21
 						Icon_ID_Value = ICON_IDX.ICON_ELSP
@@ -1189,15 +1189,15 @@ Friend Class eventsF
 						xTXT_DEV = t(513) & " - " & t(493)
 					Case Else
 						Icon_ID_Value = -1
-						xTXT_DEV = "<Unknown device type: " + AddChr34(impulskontrolle) + ">"
+						xTXT_DEV = "<Unknown device type: " + AddChr34(typeHex) + ">"
 				End Select
-				DevID = ELS_DBfindELSdeviceID(TypID, valHexStrI(outstr))
-				xTXT_TYP = "TYP_" + impulskontrolle
+				DevID = ELS_DBfindELSdeviceID(TypID, valHexStrI(devNumHex))
+				xTXT_TYP = "TYP_" + typeHex
 				' The node name holds list number times ten plus entry, the index that
 				' DoMenuAction later parses and show_Evts/del_Evts split by ten.
 				xTXT_IDX = "IDX_" + str0(i * 10 + j, 3)
 				If Not DeviceTree.Nodes.ContainsKey(xTXT_TYP) Then
-					DeviceTree.Nodes.Add(xTXT_TYP, impulskontrolle & " - " & xTXT_DEV, Icon_ID_Value)
+					DeviceTree.Nodes.Add(xTXT_TYP, typeHex & " - " & xTXT_DEV, Icon_ID_Value)
 					DeviceTree.Nodes(xTXT_TYP).SelectedImageIndex = DeviceTree.Nodes(xTXT_TYP).ImageIndex
 				End If
 				If DevID < 200 Then
@@ -1211,14 +1211,14 @@ Friend Class eventsF
 					If ELS_DBgetELSdevice(DevID, stypid, s_devAdr, s_name, s_memo) > 0 Then
 						DeviceTree.Nodes.Find(xTXT_TYP, False)(0).Nodes.Add(xTXT_IDX, RTrim(Mid(s_name, 1, 40)), Icon_ID_Value)
 					Else
-						DeviceTree.Nodes.Find(xTXT_TYP, False)(0).Nodes.Add(xTXT_IDX, impulskontrolle & "." & outstr, Icon_ID_Value)
+						DeviceTree.Nodes.Find(xTXT_TYP, False)(0).Nodes.Add(xTXT_IDX, typeHex & "." & devNumHex, Icon_ID_Value)
 					End If
 				Else
-					DeviceTree.Nodes.Find(xTXT_TYP, False)(0).Nodes.Add(xTXT_IDX, impulskontrolle & "." & outstr, Icon_ID_Value)
+					DeviceTree.Nodes.Find(xTXT_TYP, False)(0).Nodes.Add(xTXT_IDX, typeHex & "." & devNumHex, Icon_ID_Value)
 				End If
 				' The Tag holds the "TT.NNNNNNNN" key, which the loop below compares to reselect
 				' the current device after the rebuild.
-				DeviceTree.Nodes.Item(xTXT_TYP).Nodes(xTXT_IDX).Tag = impulskontrolle & "." & outstr
+				DeviceTree.Nodes.Item(xTXT_TYP).Nodes(xTXT_IDX).Tag = typeHex & "." & devNumHex
 			Next j
 		Next i
 		Dim devtypMatches() As TreeNode
