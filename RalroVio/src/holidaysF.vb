@@ -72,7 +72,7 @@ Friend Class holidaysF
         LST_Holidays.Columns.Insert(0, t(48), 50, HorizontalAlignment.Center)
         LST_Holidays.Columns.Insert(1, t(10), 75, HorizontalAlignment.Center)
 
-        Dim y As Byte, m As Byte, x As Byte, d As Byte
+        Dim iday As Byte, imonth As Byte, icent As Byte, iyear As Byte
 
         For i As Byte = 0 To 31
 
@@ -82,13 +82,13 @@ Friend Class holidaysF
             LST_Holidays.Items.Insert(i, "[" & VB.Right("00" & (i + 1).ToString, 2) & "]", 0)
 
             ' Slots without a stored date show only their number. Stored dates show as
-            ' year.month.day, each padded to two digits, so 5 becomes 05.
-            If ELS_DBreadHol(i, y, m, x, d) = 1 Then
+            ' day.month.year, each padded to two digits, so 5 becomes 05.
+            If ELS_DBreadHol(i, iday, imonth, icent, iyear) = 1 Then
 
                 If LST_Holidays.Items(i).SubItems.Count > 1 Then
-                    LST_Holidays.Items(i).SubItems(1).Text = VB.Right("00" & y, 2) & "." & VB.Right("00" & m, 2) & "." & VB.Right("00" & d, 2)
+                    LST_Holidays.Items(i).SubItems(1).Text = VB.Right("00" & iday, 2) & "." & VB.Right("00" & imonth, 2) & "." & VB.Right("00" & iyear, 2)
                 Else
-                    LST_Holidays.Items(i).SubItems.Insert(1, New ListViewItem.ListViewSubItem(Nothing, VB.Right("00" & y, 2) & "." & VB.Right("00" & m, 2) & "." & VB.Right("00" & d, 2)))
+                    LST_Holidays.Items(i).SubItems.Insert(1, New ListViewItem.ListViewSubItem(Nothing, VB.Right("00" & iday, 2) & "." & VB.Right("00" & imonth, 2) & "." & VB.Right("00" & iyear, 2)))
                 End If
 
             End If

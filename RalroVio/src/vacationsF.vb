@@ -63,7 +63,7 @@ Friend Class vacationsF
     Sub show_vacations()
         Dim i As Byte
 
-        Dim day1, day2, month1, month2, year1, year2, extra1, extra2 As Byte
+        Dim day1, day2, month1, month2, year1, year2, cent1, cent2 As Byte
 
         ' Hidden while all fifteen rows are rebuilt, then shown and refreshed once.
         LST_Vacations.Visible = False
@@ -86,7 +86,7 @@ Friend Class vacationsF
 
             ' Date columns are filled only when the read returns 1; otherwise the row shows just
             ' its number.
-            If ELS_DBreadVac(i, day1, month1, extra1, year1, day2, month2, extra2, year2) = 1 Then
+            If ELS_DBreadVac(i, day1, month1, cent1, year1, day2, month2, cent2, year2) = 1 Then
                 If (LST_Vacations.Items(i).SubItems.Count > 1) Then
                     ' Dates show as two-digit day.month.year; day 5, month 3, year 24 gives
                     ' "05.03.24".
