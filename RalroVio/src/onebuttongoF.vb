@@ -261,7 +261,7 @@ Friend Class onebuttongoF
         Dim n As Integer
         Dim sortarray1() As String
         Dim sortarray2() As Integer
-        Dim error_flag As Boolean
+        Dim success As Boolean
 
         Dim DOM_Version, DOM_Type, DOM_Serial, DOM_Hardware As Byte
 
@@ -289,8 +289,8 @@ Friend Class onebuttongoF
             End If
         Next i
         PROTECTOR_getDeviceFirmware(DOM_Version, DOM_Type, DOM_Serial, DOM_Hardware)
-        error_flag = True
-        Return error_flag
+        success = True
+        Return success
     End Function
 
     ''' <summary>
@@ -352,7 +352,7 @@ Friend Class onebuttongoF
         Dim event_string As String
         Dim act_err_message As String
 
-        Dim error_flag As Boolean = False
+        Dim success As Boolean = False
 
         ' 1) look for supported devices
         DeviceID = ELS_DBfindELSdeviceID(CURRENT_DEVICE_TYPE, CURRENT_DEVICE_NUMBER)
@@ -360,7 +360,7 @@ Friend Class onebuttongoF
         If DeviceID = 200 Then
             AppendText(AddHdLR(t(98)) & vbCrLf)
             AppendText(t(80) & vbCrLf)
-            error_flag = False
+            success = False
             GoTo End_Of_OBG_for_ELSP
         End If
 
@@ -1027,12 +1027,12 @@ Get_DOM_Servicedata:
             ' The device flag is cleared only after every enabled step has succeeded.
             ELS_DBremoveFlag(DeviceID, 1)
 
-            error_flag = True
+            success = True
         End If
 
 End_Of_OBG_for_ELSP:
 
-        Return error_flag
+        Return success
     End Function
 
     Private Function GO_FOR_GUARDIAN() As Boolean
@@ -1096,7 +1096,7 @@ End_Of_OBG_for_ELSP:
         Dim msg As String
         Dim ZoneDef As String
         Dim event_string As String
-        Dim error_flag As Boolean
+        Dim success As Boolean
 
         If IsGuardian Then
             ProtectorName = "DOM Guardian"
@@ -1111,7 +1111,7 @@ End_Of_OBG_for_ELSP:
         If DeviceID = 200 Then
             AppendText(AddHdLR(t(98)) & vbCrLf)
             AppendText(t(80) & vbCrLf)
-            error_flag = False
+            success = False
 
         Else
 
@@ -1751,14 +1751,14 @@ End_Of_OBG_for_ELSP:
                     Next k
                     MsgBox1(t(510) & " " & t(509) & ": " & OpError, MsgBoxStyle.Critical, "")
                 End If
-                error_flag = True
+                success = True
             End If
 
         End If
 
 End_Of_OBG_for_Dom:
 
-        Return error_flag
+        Return success
     End Function
 
 End Class
