@@ -527,8 +527,8 @@ Friend Class edittranspondersF
         Dim accesstimes As String = New String(dllChr(0), 21)
         Dim trdTp As Byte
         Dim trdID As Integer
-        Dim cnt_right As Integer = 0
-        Dim cnt_wrong As Integer = 0
+        Dim cnt_unchanged As Integer = 0
+        Dim cnt_added As Integer = 0
         Dim cnt_none As Integer = 0
         Dim n As Integer
         Dim date_from As Date
@@ -684,12 +684,12 @@ Friend Class edittranspondersF
                         firstdayLOC, _
                         lastdayLOC, _
                         SerNumLoc) = 1 Then
-                    cnt_right = cnt_right + 1
+                    cnt_unchanged = cnt_unchanged + 1
                 Else
                     ' A device in the access list without an entry gets timezone 32 with zero day
                     ' values. Devices that already had an entry are left unchanged.
                     ELS_DBwriteLOC(dev_SN, ID2edit2, 32, 0, 0, 0)
-                    cnt_wrong = cnt_wrong + 1
+                    cnt_added = cnt_added + 1
                 End If
 
             End If
@@ -712,8 +712,8 @@ Friend Class edittranspondersF
 
         Next n
 
-        PDA_log("DEV-CONF: " & cnt_wrong & " transponders have been added (access) [0113]")
-        PDA_log("DEV-CONF: " & cnt_right & " transponders stay unchanged (access) [0114]")
+        PDA_log("DEV-CONF: " & cnt_added & " transponders have been added (access) [0113]")
+        PDA_log("DEV-CONF: " & cnt_unchanged & " transponders stay unchanged (access) [0114]")
         PDA_log("DEV-CONF: " & cnt_none & " transponders without locking plan (no access) [0115]")
 
         MousePointer = mpDefault
