@@ -443,10 +443,10 @@ Friend Class editTimezonesF
         Dim ctr3 As Integer
         Dim planspeicherpos As Byte
 
-        Dim von1 As Byte
-        Dim bis1 As Byte
-        Dim von2 As Byte
-        Dim bis2 As Byte
+        Dim fromHour As Byte
+        Dim fromMin As Byte
+        Dim toHour As Byte
+        Dim toMin As Byte
 
         Dim visname As String
 
@@ -476,16 +476,16 @@ Friend Class editTimezonesF
                 newTZstring = Mid(newTZstring, 1, planspeicherpos - 1) & dllChr(255) & dllChr(255) & dllChr(255) & dllChr(255) & Mid(newTZstring, planspeicherpos + 4)
 
             Else
-                ' von1 and bis1 take the hour and minute of the From picker. von2 and bis2 take
+                ' fromHour and fromMin take the hour and minute of the From picker. toHour and toMin take
                 ' those of the To picker.
-                von1 = CByte(DateTimePicker1.Value.Hour)
-                bis1 = CByte(DateTimePicker1.Value.Minute)
-                von2 = CByte(DateTimePicker2.Value.Hour)
-                bis2 = CByte(DateTimePicker2.Value.Minute)
+                fromHour = CByte(DateTimePicker1.Value.Hour)
+                fromMin = CByte(DateTimePicker1.Value.Minute)
+                toHour = CByte(DateTimePicker2.Value.Hour)
+                toMin = CByte(DateTimePicker2.Value.Minute)
 
                 ' And binds tighter than Or, so the end must be strictly later than the start on
                 ' the same day. 08:00-08:00 and periods across midnight are rejected.
-                If von2 < von1 Or von2 = von1 And bis2 <= bis1 Then
+                If toHour < fromHour Or toHour = fromHour And toMin <= fromMin Then
                     MsgBox1(t(189), MsgBoxStyle.Critical, "[!]")
                     GRD_Timezone.ClearSelection()
                     GRD_Timezone.Refresh()
@@ -493,9 +493,9 @@ Friend Class editTimezonesF
                     Exit Sub
                 End If
 
-                GRD_Timezone.Item(ctr2, ctr3 - 1).Value = Microsoft.VisualBasic.Strings.Right("00" & von1, 2) & ":" & Microsoft.VisualBasic.Strings.Right("00" & bis1, 2) & "-" & Microsoft.VisualBasic.Strings.Right("00" & von2, 2) & ":" & Microsoft.VisualBasic.Strings.Right("00" & bis2, 2)
+                GRD_Timezone.Item(ctr2, ctr3 - 1).Value = Microsoft.VisualBasic.Strings.Right("00" & fromHour, 2) & ":" & Microsoft.VisualBasic.Strings.Right("00" & fromMin, 2) & "-" & Microsoft.VisualBasic.Strings.Right("00" & toHour, 2) & ":" & Microsoft.VisualBasic.Strings.Right("00" & toMin, 2)
 
-                newTZstring = Mid(newTZstring, 1, planspeicherpos - 1) & dllChr(von1) & dllChr(bis1) & dllChr(von2) & dllChr(bis2) & Mid(newTZstring, planspeicherpos + 4)
+                newTZstring = Mid(newTZstring, 1, planspeicherpos - 1) & dllChr(fromHour) & dllChr(fromMin) & dllChr(toHour) & dllChr(toMin) & Mid(newTZstring, planspeicherpos + 4)
 
             End If
 
