@@ -249,15 +249,15 @@ Public Class BatteryDepassivF
    End Sub
 
 
-   Private Sub serviceF_Shown(ByVal Sender As Object, ByVal e As EventArgs) Handles MyBase.Shown
+   Private Sub BatteryDepassivF_Shown(ByVal Sender As Object, ByVal e As EventArgs) Handles MyBase.Shown
       btnBack.Focus()
    End Sub
 
-   Private Sub serviceF_Load(ByVal Sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+   Private Sub BatteryDepassivF_Load(ByVal Sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
       LoadForm()
    End Sub
 
-   Private Sub serviceF_FormClosing(ByVal sender As System.Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles MyBase.FormClosing
+   Private Sub BatteryDepassivF_FormClosing(ByVal sender As System.Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles MyBase.FormClosing
       ' Blocks closing while a save is running (MousePointer 11). A path that leaves it non-zero
       ' leaves the form unclosable.
       If MousePointer <> mpDefault Then
@@ -266,7 +266,7 @@ Public Class BatteryDepassivF
       End If
    End Sub
 
-   Private Sub serviceF_Disposed(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Disposed
+   Private Sub BatteryDepassivF_Disposed(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Disposed
       FormLoaded = False
    End Sub
 

@@ -68,7 +68,7 @@ Friend Class languageF
 			ctl.Cursor = System.Windows.Forms.Cursors.Hand
 		Next 
 	End Sub
-	Private Sub startupF_Load(ByVal Sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+	Private Sub languageF_Load(ByVal Sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
 		LoadForm()
 	End Sub
 

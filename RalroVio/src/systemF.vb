@@ -82,16 +82,16 @@ Friend Class systemF
     Private Sub systemF_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         LoadForm()
     End Sub
-    Private Sub userF_Shown(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Shown
+    Private Sub systemF_Shown(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Shown
         ' Shown can fire more than once; only the first sets the flag.
         If FormShown Then Exit Sub
         FormShown = True
     End Sub
-    Private Sub userF_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles MyBase.FormClosing
+    Private Sub systemF_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles MyBase.FormClosing
         ' The back handler clears FormShown, so closing runs it only once.
         If FormShown Then BUT_Back_Click(btnBack, New System.EventArgs())
     End Sub
-    Private Sub userF_Disposed(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Disposed
+    Private Sub systemF_Disposed(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Disposed
         FormLoaded = False
     End Sub
 	
