@@ -621,7 +621,7 @@ ProcError:
         Dim mnCfgHi2Bit As Integer 'combo control code
         Dim mbCfgBuff(15) As Integer
         Dim msIOCfg32 As String
-        Dim mnLen As Integer
+        Dim mnPos As Integer
         Dim mnInd As Integer
 
         ' E1 combo
@@ -704,11 +704,11 @@ ProcError:
 
         ' Build ConfigString32
         msIOCfg32 = StringC("0"c, 32)
-        mnLen = 1
+        mnPos = 1
         mnInd = 0
         Do While mnInd <= 15
-            Mid(msIOCfg32, mnLen, 2) = hex0(mbCfgBuff(mnInd), 2)
-            mnLen = mnLen + 2
+            Mid(msIOCfg32, mnPos, 2) = hex0(mbCfgBuff(mnInd), 2)
+            mnPos = mnPos + 2
             mnInd = mnInd + 1
         Loop
 
