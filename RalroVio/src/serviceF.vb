@@ -318,7 +318,7 @@ MExit:
         ' --------------------------------------------------------
         ' Main actions for service report for GUARDIAN
         ' --------------------------------------------------------
-        Dim z As Byte, y As Byte, y_min As Byte
+        Dim battLevel As Byte, battCapacity As Byte, y_min As Byte
         Dim batVoltage As Byte, batM1 As Byte, batM2 As Byte
         Dim PID As Byte, D_p As Byte, BP As Byte, BSX As Byte, BPP As Byte, TZZ As Byte
         Dim couplingTime As Byte, freeDoorTZ As Byte, evtxMode As Byte, ret As Byte
@@ -327,7 +327,7 @@ MExit:
         Dim objectID As Int32, singleID As Int32, areaID As Int32, objectPWD As Int32
         Dim tbb As String, Msg As String, y1 As String, y2 As String, SVPtr As Int32
         Dim ptrInd As Int32, ptrSpg As Int32
-        Dim EEdata As String, Startaddr As Int32, S4096 As Int32, EEoffset As Int32
+        Dim EEdata As String, Startaddr As Int32, eeAddr As Int32, EEoffset As Int32
         Dim ELS_DBdev_number As Int32
         Dim EEarray() As Byte
         Dim m100 As Int32, m5 As Int32, o As Int32
@@ -401,13 +401,13 @@ MExit:
             pbService.Maximum = 65536
             pbService.Value = 0
             pbService.Visible = True
-            S4096 = 0
+            eeAddr = 0
             ' 65536 bytes in 128-byte blocks means 512 reads. The progress bar is redrawn when
             ' EEoffset is a multiple of 1024, i.e. every eighth block. EEoffset starts at 0 as a
             ' fresh local. A failed block ends the whole report, while a failed file write only
             ' shows the error and the report continues.
             Do While EEoffset < 65536
-                If PROTECTOR_ReadEEPROMOffsetB(S4096, 0, 128, EEarray, EEoffset) = False Then
+                If PROTECTOR_ReadEEPROMOffsetB(eeAddr, 0, 128, EEarray, EEoffset) = False Then
                     MsgBox1(t(77), MsgBoxStyle.Exclamation, "[!]")
                     GoTo MOne
                 End If
@@ -440,25 +440,25 @@ MExit:
         '-Service-Bericht-------------
         '-----------------------------
 
-        If PROTECTOR_getBattery(z, y, batVoltage, batM1, batM2) = False Then
+        If PROTECTOR_getBattery(battLevel, battCapacity, batVoltage, batM1, batM2) = False Then
             MsgBox1(t(77), MsgBoxStyle.Exclamation, "")
             GoTo MOne
         End If
 
         If LG_GR Then
-            AddToList("Batterie-Kapazität: " & y & "%")
+            AddToList("Batterie-Kapazität: " & battCapacity & "%")
 
             ' The voltage byte counts 16 mV steps, so 200 shows as 3.2 V.
             AddToList("Batterielastspannung: " & batVoltage * 16.0F / 1000 & "V")
 
-            AddToList("Batteriewarnstufe: " & z)
+            AddToList("Batteriewarnstufe: " & battLevel)
 
         Else
-            AddToList("Battery-capacity: " & y & "%")
+            AddToList("Battery-capacity: " & battCapacity & "%")
 
             AddToList("Battery load voltage: " & batVoltage * 16.0F / 1000 & "V")
 
-            AddToList("Battery warning level: " & z)
+            AddToList("Battery warning level: " & battLevel)
         End If
 
         If ELS_MOBILE.ELS4PDA_SERVICE Then
@@ -485,10 +485,10 @@ MExit:
         End If
 
         EEdata = New String(dllChr(0), 1)
-        S4096 = 64864
+        eeAddr = 64864
         ' Same half-size buffer rule and low-byte-first order as all reads here: bytes 2C 01 give
         ' 300 days.
-        If PROTECTOR_ReadEEPROM(S4096, 0, 2, EEdata) > 0 Then
+        If PROTECTOR_ReadEEPROM(eeAddr, 0, 2, EEdata) > 0 Then
             If LG_GR Then
                 AddToList("Batteriewechsel vor: " & CStr(256 * dllMIDB(EEdata, 1) + dllMIDB(EEdata, 0)) & " Tagen")
             Else
@@ -505,8 +505,8 @@ MExit:
 
             '-Zyklen aufsummiert--------
             EEdata = New String(dllChr(0), 2)
-            S4096 = 64887
-            If PROTECTOR_ReadEEPROM(S4096, 0, 4, EEdata) > 0 Then
+            eeAddr = 64887
+            If PROTECTOR_ReadEEPROM(eeAddr, 0, 4, EEdata) > 0 Then
                 ' Four bytes, least significant first: 10 27 00 00 gives 10000.
                 AddToList("Zyklen berechtigt (alle): " & CStr(16777216 * dllMIDB(EEdata, 3) + 65536 * dllMIDB(EEdata, 2) + 256 * dllMIDB(EEdata, 1) + dllMIDB(EEdata, 0)), False)
             Else
@@ -515,8 +515,8 @@ MExit:
             End If
 
             EEdata = New String(dllChr(0), 1)
-            S4096 = 64893
-            If PROTECTOR_ReadEEPROM(S4096, 0, 2, EEdata) > 0 Then
+            eeAddr = 64893
+            If PROTECTOR_ReadEEPROM(eeAddr, 0, 2, EEdata) > 0 Then
                 AddToList("Zyklen in dieser Warnstufe: " & CStr(256 * dllMIDB(EEdata, 1) + dllMIDB(EEdata, 0)), True)
             Else
                 MsgBox1(t(77), MsgBoxStyle.Exclamation, "")
@@ -524,8 +524,8 @@ MExit:
             End If
 
             EEdata = New String(dllChr(0), 2)
-            S4096 = 64866
-            If PROTECTOR_ReadEEPROM(S4096, 0, 4, EEdata) > 0 Then
+            eeAddr = 64866
+            If PROTECTOR_ReadEEPROM(eeAddr, 0, 4, EEdata) > 0 Then
                 AddToList("Zyklen berechtigt (BAT): " & CStr(16777216 * dllMIDB(EEdata, 3) + 65536 * dllMIDB(EEdata, 2) + 256 * dllMIDB(EEdata, 1) + dllMIDB(EEdata, 0)), False)
             Else
                 MsgBox1(t(77), MsgBoxStyle.Exclamation, "")
@@ -533,8 +533,8 @@ MExit:
             End If
 
             EEdata = New String(dllChr(0), 1)
-            S4096 = 64870
-            If PROTECTOR_ReadEEPROM(S4096, 0, 2, EEdata) > 0 Then
+            eeAddr = 64870
+            If PROTECTOR_ReadEEPROM(eeAddr, 0, 2, EEdata) > 0 Then
                 AddToList("Zyklen unberechtigt: " & CStr(256 * dllMIDB(EEdata, 1) + dllMIDB(EEdata, 0)), False)
             Else
                 MsgBox1(t(77), MsgBoxStyle.Exclamation, "")
@@ -542,8 +542,8 @@ MExit:
             End If
 
             EEdata = New String(dllChr(0), 1)
-            S4096 = 64872
-            If PROTECTOR_ReadEEPROM(S4096, 0, 2, EEdata) > 0 Then
+            eeAddr = 64872
+            If PROTECTOR_ReadEEPROM(eeAddr, 0, 2, EEdata) > 0 Then
                 AddToList("Zyklen De-Passivierung: " & CStr(256 * dllMIDB(EEdata, 1) + dllMIDB(EEdata, 0)), False)
             Else
                 MsgBox1(t(77), MsgBoxStyle.Exclamation, "")
@@ -551,8 +551,8 @@ MExit:
             End If
 
             EEdata = New String(dllChr(0), 1)
-            S4096 = 64874
-            If PROTECTOR_ReadEEPROM(S4096, 0, 2, EEdata) > 0 Then
+            eeAddr = 64874
+            If PROTECTOR_ReadEEPROM(eeAddr, 0, 2, EEdata) > 0 Then
                 AddToList("Zyklen Kartenprogrammierung: " & CStr(256 * dllMIDB(EEdata, 1) + dllMIDB(EEdata, 0)), False)
             Else
                 MsgBox1(t(77), MsgBoxStyle.Exclamation, "")
@@ -560,8 +560,8 @@ MExit:
             End If
 
             EEdata = New String(dllChr(0), 1)
-            S4096 = 64876
-            If PROTECTOR_ReadEEPROM(S4096, 0, 2, EEdata) > 0 Then
+            eeAddr = 64876
+            If PROTECTOR_ReadEEPROM(eeAddr, 0, 2, EEdata) > 0 Then
                 AddToList("Zyklen Ereignisse über IR: " & CStr(256 * dllMIDB(EEdata, 1) + dllMIDB(EEdata, 0)), False)
             Else
                 MsgBox1(t(77), MsgBoxStyle.Exclamation, "")
@@ -569,8 +569,8 @@ MExit:
             End If
 
             EEdata = New String(dllChr(0), 1)
-            S4096 = 64878
-            If PROTECTOR_ReadEEPROM(S4096, 0, 2, EEdata) > 0 Then
+            eeAddr = 64878
+            If PROTECTOR_ReadEEPROM(eeAddr, 0, 2, EEdata) > 0 Then
                 AddToList("Zyklen Berechtigungen über IR: " & CStr(256 * dllMIDB(EEdata, 1) + dllMIDB(EEdata, 0)), False)
             Else
                 MsgBox1(t(77), MsgBoxStyle.Exclamation, "")
@@ -578,16 +578,16 @@ MExit:
             End If
 
             EEdata = New String(dllChr(0), 1)
-            S4096 = 64883
-            If PROTECTOR_ReadEEPROM(S4096, 0, 2, EEdata) > 0 Then
+            eeAddr = 64883
+            If PROTECTOR_ReadEEPROM(eeAddr, 0, 2, EEdata) > 0 Then
                 AddToList("Zyklen bei DA/DZ: " & CStr(256 * dllMIDB(EEdata, 1) + dllMIDB(EEdata, 0)), False)
             Else
                 MsgBox1(t(77), MsgBoxStyle.Exclamation, "")
                 GoTo MOne
             End If
             EEdata = New String(dllChr(0), 1)
-            S4096 = 64968
-            If PROTECTOR_ReadEEPROM(S4096, 0, 2, EEdata) > 0 Then
+            eeAddr = 64968
+            If PROTECTOR_ReadEEPROM(eeAddr, 0, 2, EEdata) > 0 Then
                 AddToList("Zyklen DA/DZ: " & CStr(256 * dllMIDB(EEdata, 1) + dllMIDB(EEdata, 0)), False)
             Else
                 MsgBox1(t(77), MsgBoxStyle.Exclamation, "")
@@ -597,8 +597,8 @@ MExit:
         End If ' extended output
 
         EEdata = New String(dllChr(0), 4)
-        S4096 = 64960
-        If PROTECTOR_ReadEEPROM(S4096, 0, 8, EEdata) > 0 Then
+        eeAddr = 64960
+        If PROTECTOR_ReadEEPROM(eeAddr, 0, 8, EEdata) > 0 Then
             If LG_GR Then
                 ' Eight bytes: day, month and two year bytes, then the same layout for the battery
                 ' replacement. Bytes 12, 3, 20, 15 show "12.3.2015".
@@ -623,47 +623,47 @@ MExit:
             '-----------------------------
             SVE = New String(dllChr(0), 180)
 
-            S4096 = 64977
+            eeAddr = 64977
             ' The three 120-byte reads fill SVE at offsets 0, 120 and 240, 360 bytes in all, which
             ' are the 120 three-byte events decoded in DisplayAndSave_ServiceData.
-            If PROTECTOR_ReadEEPROMOffset(S4096, 0, 120, SVE, 0) = 0 Then
+            If PROTECTOR_ReadEEPROMOffset(eeAddr, 0, 120, SVE, 0) = 0 Then
                 MsgBox1(t(77), MsgBoxStyle.Exclamation, "")
                 GoTo MOne
             End If
 
-            If PROTECTOR_ReadEEPROMOffset(S4096, 0, 120, SVE, 120) = 0 Then
+            If PROTECTOR_ReadEEPROMOffset(eeAddr, 0, 120, SVE, 120) = 0 Then
                 MsgBox1(t(77), MsgBoxStyle.Exclamation, "")
                 GoTo MOne
             End If
 
-            If PROTECTOR_ReadEEPROMOffset(S4096, 0, 120, SVE, 240) = 0 Then
+            If PROTECTOR_ReadEEPROMOffset(eeAddr, 0, 120, SVE, 240) = 0 Then
                 MsgBox1(t(77), MsgBoxStyle.Exclamation, "")
                 GoTo MOne
             End If
 
             SVARH(0) = New String(dllChr(0), 3)
-            S4096 = 126
+            eeAddr = 126
             ' The cards come from labels 126, 127 and 128, six bytes each, stored in SVARH(0..2).
-            If PROTECTOR_ReadVEEPROM(S4096, 6, SVARH(0)) = 0 Then
+            If PROTECTOR_ReadVEEPROM(eeAddr, 6, SVARH(0)) = 0 Then
                 MsgBox1(t(77), MsgBoxStyle.Exclamation, "")
                 GoTo MOne
             End If
             SVARH(1) = New String(dllChr(0), 3)
-            S4096 = 127
-            If PROTECTOR_ReadVEEPROM(S4096, 6, SVARH(1)) = 0 Then
+            eeAddr = 127
+            If PROTECTOR_ReadVEEPROM(eeAddr, 6, SVARH(1)) = 0 Then
                 MsgBox1(t(77), MsgBoxStyle.Exclamation, "")
                 GoTo MOne
             End If
             SVARH(2) = New String(dllChr(0), 3)
-            S4096 = 128
-            If PROTECTOR_ReadVEEPROM(S4096, 6, SVARH(2)) = 0 Then
+            eeAddr = 128
+            If PROTECTOR_ReadVEEPROM(eeAddr, 6, SVARH(2)) = 0 Then
                 MsgBox1(t(77), MsgBoxStyle.Exclamation, "")
                 GoTo MOne
             End If
 
             EEdata = New String(dllChr(0), 1)
-            S4096 = 64880
-            If PROTECTOR_ReadEEPROM(S4096, 0, 2, EEdata) > 0 Then
+            eeAddr = 64880
+            If PROTECTOR_ReadEEPROM(eeAddr, 0, 2, EEdata) > 0 Then
                 AddToList("Nächster Lastspg.-Wert (Zyklus): " & CStr(256 * dllMIDB(EEdata, 1) + dllMIDB(EEdata, 0)))
                 ptrSpg = 256 * dllMIDB(EEdata, 1) + dllMIDB(EEdata, 0)
             Else
@@ -672,8 +672,8 @@ MExit:
             End If
 
             EEdata = New String(dllChr(0), 1)
-            S4096 = 64885
-            If PROTECTOR_ReadEEPROM(S4096, 0, 2, EEdata) > 0 Then
+            eeAddr = 64885
+            If PROTECTOR_ReadEEPROM(eeAddr, 0, 2, EEdata) > 0 Then
                 If dllMIDB(EEdata, 0) > 0 Then
                     AddToList("Überlauf (Zyklus): Ja")
                     overflowSPG = True
@@ -686,8 +686,8 @@ MExit:
             End If
 
             EEdata = New String(dllChr(0), 1)
-            S4096 = 64882
-            If PROTECTOR_ReadEEPROM(S4096, 0, 2, EEdata) > 0 Then
+            eeAddr = 64882
+            If PROTECTOR_ReadEEPROM(eeAddr, 0, 2, EEdata) > 0 Then
                 ' The indication-pulse ring has 100 slots, so only the low byte of this pointer is
                 ' used. The load-voltage pointer above needs both bytes for its 500 slots.
                 ptrInd = dllMIDB(EEdata, 0)
@@ -698,8 +698,8 @@ MExit:
             End If
 
             EEdata = New String(dllChr(0), 1)
-            S4096 = 64886
-            If PROTECTOR_ReadEEPROM(S4096, 0, 2, EEdata) > 0 Then
+            eeAddr = 64886
+            If PROTECTOR_ReadEEPROM(eeAddr, 0, 2, EEdata) > 0 Then
                 If dllMIDB(EEdata, 0) > 0 Then
                     AddToList("Überlauf (Indikationspulse): Ja", True)
                     overflowIND = True
@@ -937,7 +937,7 @@ MOne:
         ' --------------------------------------------------------
         ' Main actions for service report for PROTECTOR
         ' --------------------------------------------------------
-        Dim z As Byte, y As Byte, y_min As Byte
+        Dim battLevel As Byte, battCapacity As Byte, y_min As Byte
         Dim batVoltage As Byte, batM1 As Byte, batM2 As Byte
         Dim PID As Byte, D_p As Byte, BP As Byte, BSX As Byte, BPP As Byte, TZZ As Byte
         Dim couplingTime As Byte, freeDoorTZ As Byte, evtxMode As Byte, ret As Byte
@@ -946,7 +946,7 @@ MOne:
         Dim objectID As Int32, singleID As Int32, areaID As Int32, objectPWD As Int32
         Dim tbb As String, Msg As String, SVPtr As Int32
         Dim ptrInd As Int32, ptrSpg As Int32
-        Dim EEdata As String, label129 As String, Startaddr As Int32, S4096 As Int32, EEoffset As Int32
+        Dim EEdata As String, label129 As String, Startaddr As Int32, eeAddr As Int32, EEoffset As Int32
         Dim ELS_DBdev_number As Int32
         Dim EEarray() As Byte
         Dim m100 As Int32, m5 As Int32, o As Int32
@@ -1029,10 +1029,10 @@ MOne:
             pbService.Maximum = 65536
             pbService.Value = 0
             pbService.Visible = True
-            S4096 = 0
+            eeAddr = 0
             ' Same 512 reads of 128 bytes with a redraw every 1024 bytes as in the Guardian path.
             Do While EEoffset < 65536
-                If PROTECTOR_ReadEEPROMOffsetB(S4096, 0, 128, EEarray, EEoffset) = False Then
+                If PROTECTOR_ReadEEPROMOffsetB(eeAddr, 0, 128, EEarray, EEoffset) = False Then
                     MsgBox1(t(77), MsgBoxStyle.Exclamation, "[!]")
                     GoTo MOne
                 End If
@@ -1064,24 +1064,24 @@ MOne:
         '-Service-Bericht-------------
         '-----------------------------
 
-        If PROTECTOR_getBattery(z, y, batVoltage, batM1, batM2) = False Then
+        If PROTECTOR_getBattery(battLevel, battCapacity, batVoltage, batM1, batM2) = False Then
             MsgBox1(t(77), MsgBoxStyle.Exclamation, "")
             GoTo MOne
         End If
 
         If LG_GR Then
-            AddToList("Batterie-Kapazität: " & y & "%", False)
+            AddToList("Batterie-Kapazität: " & battCapacity & "%", False)
 
             AddToList("Batterielastspannung: " & batVoltage * 16.0F / 1000 & "V", False)
 
-            AddToList("Batteriewarnstufe: " & z, False)
+            AddToList("Batteriewarnstufe: " & battLevel, False)
 
         Else
-            AddToList("Battery-capacity: " & y & "%", False)
+            AddToList("Battery-capacity: " & battCapacity & "%", False)
 
             AddToList("Battery load voltage: " & batVoltage * 16.0F / 1000 & "V", False)
 
-            AddToList("Battery warning level: " & z, False)
+            AddToList("Battery warning level: " & battLevel, False)
 
         End If
 
@@ -1108,11 +1108,11 @@ MOne:
         End If
 
         EEdata = New String(dllChr(0), 1)
-        S4096 = 64864
+        eeAddr = 64864
         ' Every read in this file sizes EEdata at half the byte count (1 for 2, 2 for 4, 4 for 8,
         ' 50 for 100, 180 for 360); keep that ratio when changing a count. The value is low byte
         ' first: bytes 2C 01 give 300 days.
-        If PROTECTOR_ReadEEPROM(S4096, 0, 2, EEdata) > 0 Then
+        If PROTECTOR_ReadEEPROM(eeAddr, 0, 2, EEdata) > 0 Then
             If LG_GR Then
                 AddToList("Batteriewechsel vor: " & CStr(256 * dllMIDB(EEdata, 1) + dllMIDB(EEdata, 0)) & " Tagen", False)
             Else
@@ -1130,8 +1130,8 @@ MOne:
 
             '-Zyklen aufsummiert--------
             EEdata = New String(dllChr(0), 2)
-            S4096 = 64887
-            If PROTECTOR_ReadEEPROM(S4096, 0, 4, EEdata) > 0 Then
+            eeAddr = 64887
+            If PROTECTOR_ReadEEPROM(eeAddr, 0, 4, EEdata) > 0 Then
 
                 AddToList("Zyklen berechtigt (alle): " & CStr(16777216 * dllMIDB(EEdata, 3) + 65536 * dllMIDB(EEdata, 2) + 256 * dllMIDB(EEdata, 1) + dllMIDB(EEdata, 0)), False)
             Else
@@ -1140,8 +1140,8 @@ MOne:
             End If
 
             EEdata = New String(dllChr(0), 1)
-            S4096 = 64893
-            If PROTECTOR_ReadEEPROM(S4096, 0, 2, EEdata) > 0 Then
+            eeAddr = 64893
+            If PROTECTOR_ReadEEPROM(eeAddr, 0, 2, EEdata) > 0 Then
                 AddToList("Zyklen in dieser Warnstufe: " & CStr(256 * dllMIDB(EEdata, 1) + dllMIDB(EEdata, 0)), False)
             Else
                 MsgBox1(t(77), MsgBoxStyle.Exclamation, "")
@@ -1149,8 +1149,8 @@ MOne:
             End If
 
             EEdata = New String(dllChr(0), 2)
-            S4096 = 64866
-            If PROTECTOR_ReadEEPROM(S4096, 0, 4, EEdata) > 0 Then
+            eeAddr = 64866
+            If PROTECTOR_ReadEEPROM(eeAddr, 0, 4, EEdata) > 0 Then
 
                 AddToList("Zyklen berechtigt (BAT): " & CStr(16777216 * dllMIDB(EEdata, 3) + 65536 * dllMIDB(EEdata, 2) + 256 * dllMIDB(EEdata, 1) + dllMIDB(EEdata, 0)), False)
             Else
@@ -1159,8 +1159,8 @@ MOne:
             End If
 
             EEdata = New String(dllChr(0), 1)
-            S4096 = 64870
-            If PROTECTOR_ReadEEPROM(S4096, 0, 2, EEdata) > 0 Then
+            eeAddr = 64870
+            If PROTECTOR_ReadEEPROM(eeAddr, 0, 2, EEdata) > 0 Then
                 AddToList("Zyklen unberechtigt: " & CStr(256 * dllMIDB(EEdata, 1) + dllMIDB(EEdata, 0)), False)
             Else
                 MsgBox1(t(77), MsgBoxStyle.Exclamation, "")
@@ -1168,8 +1168,8 @@ MOne:
             End If
 
             EEdata = New String(dllChr(0), 1)
-            S4096 = 64872
-            If PROTECTOR_ReadEEPROM(S4096, 0, 2, EEdata) > 0 Then
+            eeAddr = 64872
+            If PROTECTOR_ReadEEPROM(eeAddr, 0, 2, EEdata) > 0 Then
                 AddToList("Zyklen De-Passivierung: " & CStr(256 * dllMIDB(EEdata, 1) + dllMIDB(EEdata, 0)), False)
             Else
                 MsgBox1(t(77), MsgBoxStyle.Exclamation, "")
@@ -1177,8 +1177,8 @@ MOne:
             End If
 
             EEdata = New String(dllChr(0), 1)
-            S4096 = 64874
-            If PROTECTOR_ReadEEPROM(S4096, 0, 2, EEdata) > 0 Then
+            eeAddr = 64874
+            If PROTECTOR_ReadEEPROM(eeAddr, 0, 2, EEdata) > 0 Then
                 AddToList("Zyklen Kartenprogrammierung: " & CStr(256 * dllMIDB(EEdata, 1) + dllMIDB(EEdata, 0)), False)
             Else
                 MsgBox1(t(77), MsgBoxStyle.Exclamation, "")
@@ -1186,8 +1186,8 @@ MOne:
             End If
 
             EEdata = New String(dllChr(0), 1)
-            S4096 = 64876
-            If PROTECTOR_ReadEEPROM(S4096, 0, 2, EEdata) > 0 Then
+            eeAddr = 64876
+            If PROTECTOR_ReadEEPROM(eeAddr, 0, 2, EEdata) > 0 Then
                 AddToList("Zyklen Ereignisse über IR: " & CStr(256 * dllMIDB(EEdata, 1) + dllMIDB(EEdata, 0)), False)
             Else
                 MsgBox1(t(77), MsgBoxStyle.Exclamation, "")
@@ -1195,8 +1195,8 @@ MOne:
             End If
 
             EEdata = New String(dllChr(0), 1)
-            S4096 = 64878
-            If PROTECTOR_ReadEEPROM(S4096, 0, 2, EEdata) > 0 Then
+            eeAddr = 64878
+            If PROTECTOR_ReadEEPROM(eeAddr, 0, 2, EEdata) > 0 Then
                 AddToList("Zyklen Berechtigungen über IR: " & CStr(256 * dllMIDB(EEdata, 1) + dllMIDB(EEdata, 0)), False)
             Else
                 MsgBox1(t(77), MsgBoxStyle.Exclamation, "")
@@ -1204,8 +1204,8 @@ MOne:
             End If
 
             EEdata = New String(dllChr(0), 1)
-            S4096 = 64883
-            If PROTECTOR_ReadEEPROM(S4096, 0, 2, EEdata) > 0 Then
+            eeAddr = 64883
+            If PROTECTOR_ReadEEPROM(eeAddr, 0, 2, EEdata) > 0 Then
                 AddToList("Zyklen bei DA/DZ: " & CStr(256 * dllMIDB(EEdata, 1) + dllMIDB(EEdata, 0)), False)
             Else
                 MsgBox1(t(77), MsgBoxStyle.Exclamation, "")
@@ -1220,8 +1220,8 @@ MOne:
         If BP >= 32 Then
             If ELS_MOBILE.ELS4PDA_SERVICE Then
                 EEdata = New String(dllChr(0), 1)
-                S4096 = 64968
-                If PROTECTOR_ReadEEPROM(S4096, 0, 2, EEdata) > 0 Then
+                eeAddr = 64968
+                If PROTECTOR_ReadEEPROM(eeAddr, 0, 2, EEdata) > 0 Then
                     AddToList("Zyklen DA/DZ: " & CStr(256 * dllMIDB(EEdata, 1) + dllMIDB(EEdata, 0)), True)
                 Else
                     MsgBox1(t(77), MsgBoxStyle.Exclamation, "")
@@ -1230,8 +1230,8 @@ MOne:
             End If
 
             EEdata = New String(dllChr(0), 4)
-            S4096 = 64960
-            If PROTECTOR_ReadEEPROM(S4096, 0, 8, EEdata) > 0 Then
+            eeAddr = 64960
+            If PROTECTOR_ReadEEPROM(eeAddr, 0, 8, EEdata) > 0 Then
                 If LG_GR Then
                     AddToList("Initialisierung: " & CStr(dllMIDB(EEdata, 0)) & "." & CStr(dllMIDB(EEdata, 1)) & "." & CStr(dllMIDB(EEdata, 2) * 100 + dllMIDB(EEdata, 3)), False)
                     AddToList("Batterietausch: " & CStr(dllMIDB(EEdata, 4)) & "." & CStr(dllMIDB(EEdata, 5)) & "." & CStr(dllMIDB(EEdata, 6) * 100 + dllMIDB(EEdata, 7)), False)
@@ -1315,8 +1315,8 @@ MOne:
                             AddToList("* previous days: " & CStr(dllMIDB(EEdata, 17) + dllMIDB(EEdata, 18) * 256), False)
                         End If
                         EEdata = New String(dllChr(0), 1)
-                        S4096 = 65338
-                        If PROTECTOR_ReadEEPROM(S4096, 0, 2, EEdata) > 0 Then
+                        eeAddr = 65338
+                        If PROTECTOR_ReadEEPROM(eeAddr, 0, 2, EEdata) > 0 Then
                             ' This is the only place SVPtr leaves -1, and
                             ' DisplayAndSave_ServiceData writes cards and service events only when
                             ' it is not -1. Byte 1 of the same read is the overflow flag.
@@ -1350,37 +1350,37 @@ MOne:
                         '-----------------------------
                         SVE = New String(dllChr(0), 180)
 
-                        S4096 = 64977
-                        If PROTECTOR_ReadEEPROMOffset(S4096, 0, 120, SVE, 0) = 0 Then
+                        eeAddr = 64977
+                        If PROTECTOR_ReadEEPROMOffset(eeAddr, 0, 120, SVE, 0) = 0 Then
                             MsgBox1(t(77), MsgBoxStyle.Exclamation, "")
                             GoTo MOne
                         End If
 
-                        If PROTECTOR_ReadEEPROMOffset(S4096, 0, 120, SVE, 120) = 0 Then
+                        If PROTECTOR_ReadEEPROMOffset(eeAddr, 0, 120, SVE, 120) = 0 Then
                             MsgBox1(t(77), MsgBoxStyle.Exclamation, "")
                             GoTo MOne
                         End If
 
-                        If PROTECTOR_ReadEEPROMOffset(S4096, 0, 120, SVE, 240) = 0 Then
+                        If PROTECTOR_ReadEEPROMOffset(eeAddr, 0, 120, SVE, 240) = 0 Then
                             MsgBox1(t(77), MsgBoxStyle.Exclamation, "")
                             GoTo MOne
                         End If
 
                         SVARH(0) = New String(dllChr(0), 3)
-                        S4096 = 126
-                        If PROTECTOR_ReadVEEPROM(S4096, 6, SVARH(0)) = 0 Then
+                        eeAddr = 126
+                        If PROTECTOR_ReadVEEPROM(eeAddr, 6, SVARH(0)) = 0 Then
                             MsgBox1(t(77), MsgBoxStyle.Exclamation, "")
                             GoTo MOne
                         End If
                         SVARH(1) = New String(dllChr(0), 3)
-                        S4096 = 127
-                        If PROTECTOR_ReadVEEPROM(S4096, 6, SVARH(1)) = 0 Then
+                        eeAddr = 127
+                        If PROTECTOR_ReadVEEPROM(eeAddr, 6, SVARH(1)) = 0 Then
                             MsgBox1(t(77), MsgBoxStyle.Exclamation, "")
                             GoTo MOne
                         End If
                         SVARH(2) = New String(dllChr(0), 3)
-                        S4096 = 128
-                        If PROTECTOR_ReadVEEPROM(S4096, 6, SVARH(2)) = 0 Then
+                        eeAddr = 128
+                        If PROTECTOR_ReadVEEPROM(eeAddr, 6, SVARH(2)) = 0 Then
                             MsgBox1(t(77), MsgBoxStyle.Exclamation, "")
                             GoTo MOne
                         End If
@@ -1394,8 +1394,8 @@ MOne:
                 End If
 
                 EEdata = New String(dllChr(0), 1)
-                S4096 = 64880
-                If PROTECTOR_ReadEEPROM(S4096, 0, 2, EEdata) > 0 Then
+                eeAddr = 64880
+                If PROTECTOR_ReadEEPROM(eeAddr, 0, 2, EEdata) > 0 Then
                     AddToList("Nächster Lastspg.-Wert (Zyklus): " & CStr(256 * dllMIDB(EEdata, 1) + dllMIDB(EEdata, 0)), False)
                     ptrSpg = 256 * dllMIDB(EEdata, 1) + dllMIDB(EEdata, 0)
                 Else
@@ -1404,8 +1404,8 @@ MOne:
                 End If
 
                 EEdata = New String(dllChr(0), 1)
-                S4096 = 64885
-                If PROTECTOR_ReadEEPROM(S4096, 0, 2, EEdata) > 0 Then
+                eeAddr = 64885
+                If PROTECTOR_ReadEEPROM(eeAddr, 0, 2, EEdata) > 0 Then
                     If dllMIDB(EEdata, 0) > 0 Then
                         AddToList("Überlauf (Zyklus): Ja", False)                ' ja
                         overflowSPG = True
@@ -1418,8 +1418,8 @@ MOne:
                 End If
 
                 EEdata = New String(dllChr(0), 1)
-                S4096 = 64882
-                If PROTECTOR_ReadEEPROM(S4096, 0, 2, EEdata) > 0 Then
+                eeAddr = 64882
+                If PROTECTOR_ReadEEPROM(eeAddr, 0, 2, EEdata) > 0 Then
                     ptrInd = dllMIDB(EEdata, 0)
                     AddToList("Nächster Lastspg.-Wert (Ind.): " & CStr(ptrInd), False)
                 Else
@@ -1428,8 +1428,8 @@ MOne:
                 End If
 
                 EEdata = New String(dllChr(0), 1)
-                S4096 = 64886
-                If PROTECTOR_ReadEEPROM(S4096, 0, 2, EEdata) > 0 Then
+                eeAddr = 64886
+                If PROTECTOR_ReadEEPROM(eeAddr, 0, 2, EEdata) > 0 Then
                     If dllMIDB(EEdata, 0) > 0 Then
                         AddToList("Überlauf (Indikationspulse): Ja", False)      ' ja
                         overflowIND = True
@@ -1446,8 +1446,8 @@ MOne:
                     ' The six bytes of label 129 are printed as twelve hex digits with no
                     ' separators.
                     label129 = New String(dllChr(0), 3)
-                    S4096 = 129
-                    If PROTECTOR_ReadVEEPROM(S4096, 6, label129) = 0 Then
+                    eeAddr = 129
+                    If PROTECTOR_ReadVEEPROM(eeAddr, 6, label129) = 0 Then
                         MsgBox1(t(77), MsgBoxStyle.Exclamation, "")
                         GoTo MOne
                     End If
