@@ -1025,7 +1025,7 @@ Get_DOM_Servicedata:
                 ELS_DBwriteEvents(0, 0, CShort(0), CStr(0), 0)
             End If
             ' The device flag is cleared only after every enabled step has succeeded.
-            ELS_DBremoveFlag(DeviceID, 1)
+            ELS_DBremoveFlag(DeviceID, DBFLAG_COMPLETE)
 
             success = True
         End If
@@ -1736,7 +1736,7 @@ End_Of_OBG_for_ELSP:
                     End If
                 End If
 
-                ELS_DBremoveFlag(DeviceID, 1)
+                ELS_DBremoveFlag(DeviceID, DBFLAG_COMPLETE)
 
                 ' The icon blinks five times at 300 ms per half, about 3 seconds in all, before
                 ' the error number is shown.

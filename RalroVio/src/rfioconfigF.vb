@@ -295,7 +295,7 @@ Friend Class rfioconfigF
 
         ' The last used folder is kept under the application's settings. It is empty on first use,
         ' which falls back to WorkingDir0.
-        msCurrentDir = GetSetting(AppTitle, "Settings", "rfioconfigF_LastUsedDir", "")
+        msCurrentDir = GetSetting(AppTitle, xSETTINGS, "rfioconfigF_LastUsedDir", "")
         If msCurrentDir = "" Then msCurrentDir = WorkingDir0
 
         With ofDlg
@@ -317,7 +317,7 @@ Friend Class rfioconfigF
         ' With RestoreDirectory False the dialog leaves the current directory at the chosen file's
         ' folder, so CurDir gives the folder to remember.
         msCurrentDir = CurDir()
-        SaveSetting(AppTitle, "Settings", "rfioconfigF_LastUsedDir", msCurrentDir)
+        SaveSetting(AppTitle, xSETTINGS, "rfioconfigF_LastUsedDir", msCurrentDir)
 
         ' Every exit after this point resets the cursor through LoadIOConfig1.
         MousePointer = mpArrowHourGlass
@@ -385,7 +385,7 @@ ProcError:
 
         On Error GoTo ProcError
 
-        msCurrentDir = GetSetting(AppTitle, "Settings", "rfioconfigF_LastUsedDir", "")
+        msCurrentDir = GetSetting(AppTitle, xSETTINGS, "rfioconfigF_LastUsedDir", "")
         If msCurrentDir = "" Then msCurrentDir = WorkingDir0
 
         With sfDlg
@@ -406,7 +406,7 @@ ProcError:
         If mnRes <> System.Windows.Forms.DialogResult.OK Then Exit Sub
 
         msCurrentDir = CurDir()
-        SaveSetting(AppTitle, "Settings", "rfioconfigF_LastUsedDir", msCurrentDir)
+        SaveSetting(AppTitle, xSETTINGS, "rfioconfigF_LastUsedDir", msCurrentDir)
 
         MousePointer = mpHourGlass
         Pause(50)

@@ -615,7 +615,7 @@ Friend Class transpondersF
                     msg = msg & t(193)
 
                     ' Style 4 is Yes/No; deletion is by DB slot menuID, not by key number.
-                    Dim ret As Integer = MsgBox1(msg, 4, t(145))
+                    Dim ret As Integer = MsgBox1(msg, mbs_4, t(145))
                     If ret = MsgBoxResult.Yes = True Then
                         Call ELS_DBdeleteTransponderID(menuID)
                         Call show_Transponders()
