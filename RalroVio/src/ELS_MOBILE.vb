@@ -141,7 +141,7 @@ L0:
     Exit Function
 L1:
     If DisplayErrMsg Then
-      w = f & vbCrLf & CStr(Err.Description)
+      w = f & vbCrLf & Err.Description
       MsgBox1(w, mbs_48, "")
     End If
     Resume L0

@@ -75,7 +75,7 @@ Module LOAD_LG
                 r = r & using2S("Section: # contains # text lines.", SectionHeader, CStr(MaxLg)) & vbCrLf & vbCrLf
                 r = r & using1I("Expected text lines: #.!", MAX_SZ)
             End If
-            MsgBox1(r, CType(MsgBoxStyle.Exclamation Or MsgBoxStyle.OkOnly, MsgBoxStyle), "")
+            MsgBox1(r, MsgBoxStyle.Exclamation Or MsgBoxStyle.OkOnly, "")
             Return False
         End If
         'Make sure that all text lines are present.!
@@ -89,7 +89,7 @@ Module LOAD_LG
                     r = using1S("Error in file: #.", f) & vbCrLf
                     r = r & using2S("Item: '#=' in section: '#' has not been found.!", str0(Lc, 4), SectionHeader)
                 End If
-                MsgBox1(r, CType(MsgBoxStyle.Exclamation Or MsgBoxStyle.OkOnly, MsgBoxStyle), "")
+                MsgBox1(r, MsgBoxStyle.Exclamation Or MsgBoxStyle.OkOnly, "")
                 Return False
             End If
         Next
@@ -101,7 +101,7 @@ errHandler:
         If fh <> 0 Then FileClose(fh)
         r = "Error in LoadTextFile(" & f & ")" & vbCrLf & _
             Err.Description
-        MsgBox1(r, CType(MsgBoxStyle.Critical Or MsgBoxStyle.OkOnly, MsgBoxStyle), "")
+        MsgBox1(r, MsgBoxStyle.Critical Or MsgBoxStyle.OkOnly, "")
         Return False
 
     End Function

@@ -1004,7 +1004,7 @@ skipIt:
             Loop
             ' lItems counts every record taken from the device, whether its transponder was new or
             ' not.
-            MsgBox1("" & t(88) & vbNewLine & "" & t(12) & ": " & hex0(CURRENT_DEVICE_TYPE, 2) & "." & hex0(CURRENT_DEVICE_NUMBER, 8) & vbNewLine & "" & CShort(lItems) & " " & t(13), MsgBoxStyle.Information, "")
+            MsgBox1("" & t(88) & vbNewLine & "" & t(12) & ": " & hex0(CURRENT_DEVICE_TYPE, 2) & "." & hex0(CURRENT_DEVICE_NUMBER, 8) & vbNewLine & "" & lItems & " " & t(13), MsgBoxStyle.Information, "")
         End If
         ' The list is reloaded in both branches, so a new device is shown even if the edit dialog
         ' is not opened.
@@ -1224,7 +1224,7 @@ skipIt:
             If PROTECTOR_disconnect() <> 1 Then
                 If PROTECTOR_disconnect() <> 1 Then PROTECTOR_disconnect()
             End If
-            MsgBox1("" & t(88) & vbNewLine & "" & t(12) & ": " & hex0(CURRENT_DEVICE_TYPE, 2) & "." & hex0(CURRENT_DEVICE_NUMBER, 8) & vbNewLine & "" & CShort(lItems) & " " & t(13), MsgBoxStyle.Information, "")
+            MsgBox1("" & t(88) & vbNewLine & "" & t(12) & ": " & hex0(CURRENT_DEVICE_TYPE, 2) & "." & hex0(CURRENT_DEVICE_NUMBER, 8) & vbNewLine & "" & lItems & " " & t(13), MsgBoxStyle.Information, "")
         End If
         ' ------------------------------------------------------------------------------
         If MsgBox1(t(159), MsgBoxStyle.Exclamation Or MsgBoxStyle.YesNo, "[?]") = MsgBoxResult.Yes Then
@@ -1424,7 +1424,7 @@ skipIt:
             If PROTECTOR_disconnect() <> 1 Then
                 If PROTECTOR_disconnect() <> 1 Then PROTECTOR_disconnect()
             End If
-            MsgBox1("" & t(88) & vbNewLine & "" & t(12) & ": " & hex0(CURRENT_DEVICE_TYPE, 2) & "." & hex0(CURRENT_DEVICE_NUMBER, 8) & vbNewLine & "" & CShort(lItems) & " " & t(13), MsgBoxStyle.Information, "")
+            MsgBox1("" & t(88) & vbNewLine & "" & t(12) & ": " & hex0(CURRENT_DEVICE_TYPE, 2) & "." & hex0(CURRENT_DEVICE_NUMBER, 8) & vbNewLine & "" & lItems & " " & t(13), MsgBoxStyle.Information, "")
         End If
         ' ------------------------------------------------------------------------------
         If MsgBox1(t(159), MsgBoxStyle.Exclamation Or MsgBoxStyle.YesNo, "[?]") = MsgBoxResult.Yes Then

@@ -159,7 +159,7 @@ Friend Class edittranspondersF
     Private Sub edittranspondersF_Resize(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles MyBase.Resize
         ' Both list panels get half of the group width after 55 pixels are taken for the button
         ' column. At 460 pixels each panel is 202 wide.
-        Dim w As Integer = (FRA_Devices.Width - CInt(55)) \ CInt(2)
+        Dim w As Integer = (FRA_Devices.Width - 55) \ 2
 
         Panel8.Width = w
         Panel4.Width = w
@@ -325,7 +325,7 @@ Friend Class edittranspondersF
 
         ' Only the first selected item is shown. The menu disables this entry when nothing is
         ' selected.
-        If ELS_DBreadLOC(CInt(Compatibility.VB6.GetItemData(LST_Access, LST_Access.SelectedIndex)), ID2edit2, timezreadLOC, firstdayLOC, lastdayLOC, SerNumLoc) <> 1 Then
+        If ELS_DBreadLOC(Compatibility.VB6.GetItemData(LST_Access, LST_Access.SelectedIndex), ID2edit2, timezreadLOC, firstdayLOC, lastdayLOC, SerNumLoc) <> 1 Then
             Call MsgBox1(t(57), MsgBoxStyle.Critical Or MsgBoxStyle.OKOnly, "[!]")
             Exit Sub
         End If
@@ -397,7 +397,7 @@ Friend Class edittranspondersF
         ' firstdayLOC, lastdayLOC and block_open_close are written back as read.
         For i = 0 To LST_Access.Items.Count - 1
             If LST_Access.GetSelected(i) = True Then
-                n = CInt(Compatibility.VB6.GetItemData(LST_Access, i))
+                n = Compatibility.VB6.GetItemData(LST_Access, i)
                 If ELS_DBreadLOC(n, ID2edit2, timezreadLOC, firstdayLOC, lastdayLOC, block_open_close) = 1 Then
                     ELS_DBwriteLOC(n, ID2edit2, timezwriteLOC, firstdayLOC, lastdayLOC, block_open_close)
                     cnt = cnt + 1
@@ -666,7 +666,7 @@ Friend Class edittranspondersF
 
         For n = 0 To LST_Access.Items.Count - 1
 
-            dev_SN = CInt(Compatibility.VB6.GetItemData(LST_Access, n))
+            dev_SN = Compatibility.VB6.GetItemData(LST_Access, n)
 
             If DLL_DECLARES.ELS_DBgetELSdevice(dev_SN, dev_type, dev_serial, dev_name, accesstimes) = 1 Then
 
@@ -700,7 +700,7 @@ Friend Class edittranspondersF
         '
         For n = 0 To LST_NoAccess.Items.Count - 1
 
-            dev_SN = CInt(Compatibility.VB6.GetItemData(LST_NoAccess, n))
+            dev_SN = Compatibility.VB6.GetItemData(LST_NoAccess, n)
 
             If DLL_DECLARES.ELS_DBgetELSdevice(dev_SN, dev_type, dev_serial, dev_name, accesstimes) = 1 Then
 

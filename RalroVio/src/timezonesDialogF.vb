@@ -44,7 +44,7 @@ Friend Class timezonesDialogF
         Next
 
         ' Slot 32 is added without a database check, so the list is never empty.
-        CMB_SelectTimezone.Items.Add(CStr(32))
+        CMB_SelectTimezone.Items.Add("32")
 
         ' In DropDownList style, setting Text selects the matching item, here slot 32.
         CMB_SelectTimezone.Text = "32"
