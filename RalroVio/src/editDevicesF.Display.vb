@@ -180,21 +180,20 @@ Partial Friend Class editDevicesF
     '
     Private Sub show_trd()
 
-        Dim telStr, i, j As String
+        Dim trdLastName, trdFirstName, trdData As String
         Dim dbID As Integer
-        Dim thisAccesLevel As Integer
-        Dim ComType, DevType, locLevel, lofstart, lofstop, lofdays As Byte
+        Dim trdID As Integer
+        Dim trdType, DevType, locLevel, lofstart, lofstop, lofdays As Byte
 
         'Show Access matrix
-        telStr = New String(dllChr(0), 21)
-        i = New String(dllChr(0), 21)
-        j = New String(dllChr(0), 21)
+        trdLastName = New String(dllChr(0), 21)
+        trdFirstName = New String(dllChr(0), 21)
+        trdData = New String(dllChr(0), 21)
         Dim devTel As String = New String(dllChr(0), 21)
         Dim DevDescrB As String = New String(dllChr(0), 41)
         ' Only DevType is used here, to match transponders against this device.
         If ELS_DBgetELSdevice(ID2edit, DevType, dbID, DevDescrB, devTel) = 0 Then Exit Sub
-        ' 11 is the hourglass and 0 the default pointer. The lists stay hidden while up to 3000
-        ' slots are read.
+        ' The lists stay hidden while up to 3000 slots are read.
         MousePointer = mpHourGlass
         LST_Access.Visible = False
         LST_NoAccess.Visible = False
@@ -203,15 +202,15 @@ Partial Friend Class editDevicesF
         ' The slot number k is stored as item data, so a selected entry maps back to its
         ' transponder.
         For k As Integer = 0 To 2999
-            If ELS_DBgetTransponder(k, ComType, thisAccesLevel, telStr, i, j) = 1 Then
-                If Check_If_Device_And_Transponder_Go_Together(DevType, ComType) > 0 Then
+            If ELS_DBgetTransponder(k, trdType, trdID, trdLastName, trdFirstName, trdData) = 1 Then
+                If Check_If_Device_And_Transponder_Go_Together(DevType, trdType) > 0 Then
                     ' A result of 1 means the device has an access entry for this transponder, and
                     ' its level is shown in brackets.
                     If ELS_DBreadLOC(ID2edit, k, locLevel, lofstart, lofstop, lofdays) = 1 Then
                         'devID is allowed
-                        LST_Access.Items.Add(New VB6.ListBoxItem(RTrim(Mid(telStr, 1, 20)) & " " & RTrim(Mid(i, 1, 20)) & " [" & locLevel & "]", k))
+                        LST_Access.Items.Add(New VB6.ListBoxItem(RTrim(Mid(trdLastName, 1, 20)) & " " & RTrim(Mid(trdFirstName, 1, 20)) & " [" & locLevel & "]", k))
                     Else
-                        LST_NoAccess.Items.Add(New VB6.ListBoxItem(RTrim(Mid(telStr, 1, 20)) & " " & Mid(i, 1, 20), k))
+                        LST_NoAccess.Items.Add(New VB6.ListBoxItem(RTrim(Mid(trdLastName, 1, 20)) & " " & Mid(trdFirstName, 1, 20), k))
                     End If
                 End If
             End If
