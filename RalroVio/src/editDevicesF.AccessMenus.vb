@@ -8,9 +8,9 @@ Partial Friend Class editDevicesF
     Private Sub MI_AccessList_ChangeTimezone_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MI_AccessList_ChangeTimezone.Click
 
         Dim num, i As Integer
-        Dim holidayF, workingtimeF, legalF, paramsF As Byte
+        Dim oldTZ, workingtimeF, legalF, paramsF As Byte
         Dim TZbox As Byte
-        Dim tempTZ As Integer
+        Dim trdSlot As Integer
         ' The time zone change is offered only while dataSaved is set, otherwise the t(57) message
         ' is shown.
         If dataSaved Then
@@ -29,14 +29,14 @@ Partial Friend Class editDevicesF
             num = 0
             For i = 0 To LST_Access.Items.Count - 1
                 If LST_Access.GetSelected(i) Then
-                    tempTZ = GetItemData(LST_Access, i)
+                    trdSlot = GetItemData(LST_Access, i)
                     ' Only entries whose read returns 1 are rewritten and counted, so num can be
                     ' lower than the number of selected items.
-                    If ELS_DBreadLOC(ID2edit, tempTZ, holidayF, workingtimeF, legalF, paramsF) = 1 Then
+                    If ELS_DBreadLOC(ID2edit, trdSlot, oldTZ, workingtimeF, legalF, paramsF) = 1 Then
                         ' The value read into the fourth argument is replaced by the chosen time
                         ' zone, while workingtimeF, legalF and paramsF are written back unchanged
                         ' as read.
-                        ELS_DBwriteLOC(ID2edit, tempTZ, TZbox, workingtimeF, legalF, paramsF)
+                        ELS_DBwriteLOC(ID2edit, trdSlot, TZbox, workingtimeF, legalF, paramsF)
                         num = num + 1
                     End If
                 End If
