@@ -27,7 +27,7 @@ Partial Friend Class editDevicesF
         Dim sps_Timezone As Byte
         Dim sps_TimezoneVal As Byte
 
-        Dim LOC_unused As Byte
+        Dim LOC_tz As Byte
         Dim LOC_rights As Byte
         Dim LOC_clock_MSB As Byte
         Dim LOC_clock_LSB As Byte
@@ -371,7 +371,7 @@ Partial Friend Class editDevicesF
             If ELS_DBgetTransponder(n_tr, RefDateMode, SPSbatt, V_bin256, V_bin128, V_bin32) = 1 Then
                 ' An existing LOC record is left as it is, so its rights and clock bytes survive
                 ' the save.
-                If ELS_DBreadLOC(ID2edit, n_tr, LOC_unused, LOC_rights, LOC_clock_MSB, LOC_clock_LSB) = 1 Then             ' missing access ?
+                If ELS_DBreadLOC(ID2edit, n_tr, LOC_tz, LOC_rights, LOC_clock_MSB, LOC_clock_LSB) = 1 Then             ' missing access ?
                     readCount = readCount + 1
                 Else                                                                        ' new access ?
                     ' A new access is created with 32 in the first field and zeroed rights and
@@ -462,7 +462,7 @@ Partial Friend Class editDevicesF
         Dim LOC_rights As Byte
         Dim LOC_clock_MSB As Byte
         Dim LOC_clock_LSB As Byte
-        Dim LOC_unused As Byte
+        Dim LOC_tz As Byte
         Dim AccessDateMode As Byte
         Dim RefDateMode As Byte
         Dim bitStr As String
@@ -472,7 +472,7 @@ Partial Friend Class editDevicesF
         Dim SPSnummer As Integer
         Dim RefDateModeStr As String
 
-        If ELS_DBreadLOC(ID2edit, VB6.GetItemData(LST_Access, LST_Access.SelectedIndex), LOC_unused, LOC_rights, LOC_clock_MSB, LOC_clock_LSB) = 1 Then
+        If ELS_DBreadLOC(ID2edit, VB6.GetItemData(LST_Access, LST_Access.SelectedIndex), LOC_tz, LOC_rights, LOC_clock_MSB, LOC_clock_LSB) = 1 Then
             binStr = ""
             ' The three LOC bytes are joined into one 24-character string. The loop runs from the
             ' last character to the first, so the last is listed as <1> and the first as <24>, in
@@ -516,7 +516,7 @@ Partial Friend Class editDevicesF
 
             ' The three LOC bytes are also shown as six hex digits, each padded to two digits; for
             ' example, 5 is shown as "05".
-            MsgBox1(t(7) & ": " & LOC_unused & vbCrLf & t(154) & ": " & vbCrLf & binStr & " [" & Microsoft.VisualBasic.Strings.Right("00" & Hex$(LOC_rights), 2) & Microsoft.VisualBasic.Strings.Right("00" & Hex$(LOC_clock_MSB), 2) & Microsoft.VisualBasic.Strings.Right("00" & Hex$(LOC_clock_LSB), 2) & "]" & vbCrLf & t(196) & ": " & RefDateModeStr, MsgBoxStyle.Information, "[!]")
+            MsgBox1(t(7) & ": " & LOC_tz & vbCrLf & t(154) & ": " & vbCrLf & binStr & " [" & Microsoft.VisualBasic.Strings.Right("00" & Hex$(LOC_rights), 2) & Microsoft.VisualBasic.Strings.Right("00" & Hex$(LOC_clock_MSB), 2) & Microsoft.VisualBasic.Strings.Right("00" & Hex$(LOC_clock_LSB), 2) & "]" & vbCrLf & t(196) & ": " & RefDateModeStr, MsgBoxStyle.Information, "[!]")
 
         Else
             ' This is shown when the selected transponder has no LOC record for this device.
