@@ -333,17 +333,17 @@ Friend Class onebuttongoF
         Dim TDC8_idc_lc As Integer
         Dim TDC8_lookup As Byte
         Dim LOC_Flag, in1, in2, porti As Byte
-        Dim sound As Byte
+        Dim authResult As Byte
         Dim s2 As Byte
         Dim written As Integer
         Dim i, j As Integer
-        Dim filler2 As Integer
-        Dim TRD As Integer
-        Dim TRD_start As Integer
+        Dim trdCount As Integer
+        Dim spsLeft As Integer
+        Dim spsOffset As Integer
         Dim SPS_file_size As Integer
         Dim Data As String
         Dim Data2 As String
-        Dim key As String
+        Dim trdFirstName As String
         Dim REFID As String
         Dim REFID2 As String
         Dim DOM_ID As String
@@ -655,11 +655,11 @@ Get_DOM_Servicedata:
 
                     Err.Clear()
 
-                    ' The buffer holds 2304 characters, and the returned length TRD limits every
+                    ' The buffer holds 2304 characters, and the returned length spsLeft limits every
                     ' later splice and the upload. A length of 0 means the file could not be read.
                     REFID = New String(dllChr(0), 48 * 48)
-                    TRD = ELS_readSPS(SPS_config, REFID)
-                    SPS_file_size = TRD
+                    spsLeft = ELS_readSPS(SPS_config, REFID)
+                    SPS_file_size = spsLeft
                     Select Case SPS_file_size
                         Case 0
                             PDA_log("OBG: Error reading SPS file " & SPS_config)
@@ -685,36 +685,36 @@ Get_DOM_Servicedata:
                             ' For the plain ELS-P, the time variables are patched into the program
                             ' bytes themselves: variable 1 at positions 14-15, 2 at 18-19, 3 at
                             ' 22-23, 4 at 26-27, and the time zone instance at position 6. Each
-                            ' splice keeps the length at TRD; for example, 13 + 2 + (TRD - 15) =
-                            ' TRD.
+                            ' splice keeps the length at spsLeft; for example, 13 + 2 + (spsLeft - 15) =
+                            ' spsLeft.
                             If CURRENT_DEVICE_TYPE = ELSP_TYPE_NORMAL Then ' normal ELS-P
                                 If SPS_time1_used > 0 Then
                                     REFID = Mid(REFID, 1, 13) & dllChr(Time1_var_offset) & _
                                         dllChr(Time1_var_instance) & _
-                                        Mid(REFID, 16, TRD - 15)
+                                        Mid(REFID, 16, spsLeft - 15)
                                     PDA_log("SPS: configured time variable 1 [0052]")
                                 End If
                                 If SPS_time2_used > 0 Then
                                     REFID = Mid(REFID, 1, 17) & dllChr(Time2_var_offset) & _
                                         dllChr(Time2_var_instance) & _
-                                        Mid(REFID, 20, TRD - 19)
+                                        Mid(REFID, 20, spsLeft - 19)
                                     PDA_log("SPS: configured time variable 2 [0053]")
                                 End If
                                 If SPS_time3_used > 0 Then
                                     REFID = Mid(REFID, 1, 21) & dllChr(Time3_var_offset) & _
                                         dllChr(Time3_var_instance) & _
-                                        Mid(REFID, 24, TRD - 23)
+                                        Mid(REFID, 24, spsLeft - 23)
                                     PDA_log("SPS: configured time variable 3 [0054]")
                                 End If
                                 If SPS_time4_used > 0 Then
                                     REFID = Mid(REFID, 1, 25) & dllChr(Time4_var_offset) & _
                                         dllChr(Time4_var_instance) & _
-                                        Mid(REFID, 28, TRD - 27)
+                                        Mid(REFID, 28, spsLeft - 27)
                                     PDA_log("SPS: configured time variable 4 [0055]")
                                 End If
                                 If SPS_timezone_used > 0 Then
                                     REFID = Mid(REFID, 1, 5) & dllChr(Timezone_instance) & _
-                                        Mid(REFID, 7, TRD - 6)
+                                        Mid(REFID, 7, spsLeft - 6)
                                     PDA_log("SPS: configured timezone [0056]")
                                 End If
                             Else               ' AccessManager type devices
@@ -768,22 +768,22 @@ Get_DOM_Servicedata:
                             ' chunk is cut off the front of REFID. For example, 300 bytes go at
                             ' offsets 0, 120 and 240 with sizes 120, 120 and 60, and the bar shows
                             ' 40%, 80% and 100%.
-                            TRD_start = 0
+                            spsOffset = 0
                             ' schreiben des SPS-files in ELS-P
-                            Do While TRD > 0
-                                If TRD > 120 Then
+                            Do While spsLeft > 0
+                                If spsLeft > 120 Then
                                     Ezone = 120
                                 Else
-                                    Ezone = CByte(TRD)
+                                    Ezone = CByte(spsLeft)
                                 End If
-                                If ELS_P_PDAwriteSPSdata(CShort(TRD_start), REFID, Ezone) <> 1 Then
+                                If ELS_P_PDAwriteSPSdata(CShort(spsOffset), REFID, Ezone) <> 1 Then
                                     AppendText(t(45) & vbCrLf)
                                     GoTo End_Of_OBG_for_ELSP
                                 End If
-                                REFID = Mid(REFID, Ezone + 1, TRD)
-                                TRD_start += Ezone
-                                TRD -= Ezone
-                                StatusBar(CSng(1 - TRD / SPS_file_size))
+                                REFID = Mid(REFID, Ezone + 1, spsLeft)
+                                spsOffset += Ezone
+                                spsLeft -= Ezone
+                                StatusBar(CSng(1 - spsLeft / SPS_file_size))
                             Loop
                             ' Closes the upload by rewriting offset 0 with chr 97, with up to
                             ' three attempts. Only the third failure aborts the step.
@@ -837,24 +837,24 @@ Get_DOM_Servicedata:
             End If
 
             Data2 = New String(CChar(vbNullChar), 21)
-            key = New String(CChar(vbNullChar), 21)
+            trdFirstName = New String(CChar(vbNullChar), 21)
             Data = New String(CChar(vbNullChar), 21)
             If PROGRAM_TRANSPONDERS = True Then
                 ELS_P_PDAflushAuthorisations()
                 ELS_P_PDAdelAllAuthorisations()
                 written = 0
                 AppendText(t(96) & vbCrLf)
-                filler2 = 0
+                trdCount = 0
 
                 ' Only the 3000 database slots 0-2999 are scanned. A transponder is collected only
-                ' if it exists and has a LOC entry for this device, so filler2 never exceeds 3000
+                ' if it exists and has a LOC entry for this device, so trdCount never exceeds 3000
                 ' and fits the 3001-entry buffers from LoadForm. The key is the type code as 3 hex
                 ' digits plus the number as 8: hc &H12 and lc &H1A2B give "01200001A2B".
                 For i = 0 To 2999
-                    If ELS_DBgetTransponder(i, TDC8_idc_hc, TDC8_idc_lc, Data2, key, Data) = 1 AndAlso ELS_DBreadLOC(DeviceID, i, LOC_Flag, in1, in2, porti) = 1 Then
-                        sortTRD(filler2) = Microsoft.VisualBasic.Strings.Right("00" & Hex(TDC8_idc_hc), 3) & Microsoft.VisualBasic.Strings.Right("00000000" & Hex(TDC8_idc_lc), 8)
-                        sortID(filler2) = i
-                        filler2 = filler2 + 1
+                    If ELS_DBgetTransponder(i, TDC8_idc_hc, TDC8_idc_lc, Data2, trdFirstName, Data) = 1 AndAlso ELS_DBreadLOC(DeviceID, i, LOC_Flag, in1, in2, porti) = 1 Then
+                        sortTRD(trdCount) = Microsoft.VisualBasic.Strings.Right("00" & Hex(TDC8_idc_hc), 3) & Microsoft.VisualBasic.Strings.Right("00000000" & Hex(TDC8_idc_lc), 8)
+                        sortID(trdCount) = i
+                        trdCount = trdCount + 1
                     End If
                     If (i Mod 200) = 0 Then
                         StatusBar(CSng(i / 3000.0#))
@@ -867,17 +867,17 @@ Get_DOM_Servicedata:
                             ' On AccessManager V3, the 300-transponder limit applies only in DB
                             ' modes 1 and 2; other modes have no limit check here. Other device
                             ' types are limited to 1000 unless EEPROMflag is 63.
-                            If filler2 > 300 Then
-                                AppendText(t(101) & filler2)
-                                PDA_log("OBG: too many transponders (" & filler2 & ") for this device! [0057]")
+                            If trdCount > 300 Then
+                                AppendText(t(101) & trdCount)
+                                PDA_log("OBG: too many transponders (" & trdCount & ") for this device! [0057]")
                                 GoTo End_Of_OBG_for_ELSP
                             End If
                         Case Else ' Group or no DB ModE
                     End Select
                 Else
-                    If Not (EEPROMflag = 63) And filler2 > 1000 Then
-                        AppendText(t(99) & filler2)
-                        PDA_log("OBG: too many transponders (" & filler2 & ") for this device! [0057]")
+                    If Not (EEPROMflag = 63) And trdCount > 1000 Then
+                        AppendText(t(99) & trdCount)
+                        PDA_log("OBG: too many transponders (" & trdCount & ") for this device! [0057]")
                         GoTo End_Of_OBG_for_ELSP
                     End If
                 End If
@@ -888,14 +888,14 @@ Get_DOM_Servicedata:
                 If Not go Then GoTo End_Of_OBG_for_ELSP
                 ' Authorisations are added in ascending key order because the write loop below
                 ' walks sortID after this sort. Each entry is re-read from the database.
-                LSort(0, filler2 - 1)
+                LSort(0, trdCount - 1)
 
                 AppendText(t(13) & " ")
                 System.Windows.Forms.Application.DoEvents()
                 If Not go Then GoTo End_Of_OBG_for_ELSP
-                For j = 0 To filler2 - 1
+                For j = 0 To trdCount - 1
                     If ELS_DBreadLOC(DeviceID, sortID(j), LOC_Flag, in1, in2, porti) = 1 Then
-                        ELS_DBgetTransponder(sortID(j), TDC8_idc_hc, TDC8_idc_lc, Data2, key, Data)
+                        ELS_DBgetTransponder(sortID(j), TDC8_idc_hc, TDC8_idc_lc, Data2, trdFirstName, Data)
                         TDC8_lookup = dllMID(Data, 12)
                         ' Entries with type code 255 are skipped and are not counted in written.
                         If TDC8_idc_hc < 255 Then ' valid transponder type code <> FF
@@ -907,10 +907,10 @@ Get_DOM_Servicedata:
                             ElseIf TDC8_lookup > 0 Then
                                 TDC8_lookup = 255
                             End If
-                            sound = ELS_P_PDAaddAuthorisation(TDC8_idc_hc, TDC8_idc_lc, TDC8_lookup, dllMID(Data, 1), dllMID(Data, 2), dllMID(Data, 3), dllMID(Data, 4), dllMID(Data, 5), dllMID(Data, 6), dllMID(Data, 7), dllMID(Data, 8), dllMID(Data, 9), dllMID(Data, 10), LOC_Flag, dllMID(Data, 11), in1, in2, porti)
+                            authResult = ELS_P_PDAaddAuthorisation(TDC8_idc_hc, TDC8_idc_lc, TDC8_lookup, dllMID(Data, 1), dllMID(Data, 2), dllMID(Data, 3), dllMID(Data, 4), dllMID(Data, 5), dllMID(Data, 6), dllMID(Data, 7), dllMID(Data, 8), dllMID(Data, 9), dllMID(Data, 10), LOC_Flag, dllMID(Data, 11), in1, in2, porti)
                             ' 0 is reported as a connection problem and 2 as refused by the
                             ' device; both abort. Only 1 counts as written.
-                            Select Case sound
+                            Select Case authResult
                                 Case 0
                                     AppendText(t(87) & " - ID=" & sortID(j) & vbCrLf)
                                     AppendText(t(45) & vbCrLf)
@@ -926,7 +926,7 @@ Get_DOM_Servicedata:
 
                     End If
                     If (j Mod 40) = 0 Then
-                        StatusBar(CSng(j / filler2))
+                        StatusBar(CSng(j / trdCount))
                         System.Windows.Forms.Application.DoEvents()
                         If Not go Then GoTo End_Of_OBG_for_ELSP
                     End If
@@ -934,19 +934,19 @@ Get_DOM_Servicedata:
 
                 ' The final flush uses the same codes as the add call: 1 is success, 2 is refused,
                 ' 0 is a connection problem.
-                sound = ELS_P_PDAflushAuthorisations()
-                If sound = 1 Then
+                authResult = ELS_P_PDAflushAuthorisations()
+                If authResult = 1 Then
                     AppendText(t(88) & "." & vbCrLf)
                     AppendText(written & " " & t(89) & vbCrLf)
                     PDA_log("OBG: wrote transponder rights to ELS-P/AccessManager [0059]")
                 End If
-                If sound = 2 Then
+                If authResult = 2 Then
                     AppendText(t(86) & vbCrLf)
                     PDA_log("OBG: writing transponders: denied by ELS-P/AccessManager [0060]")
                     AppendText(t(45) & vbCrLf)
                     GoTo End_Of_OBG_for_ELSP
                 End If
-                If sound = 0 Then
+                If authResult = 0 Then
                     AppendText(t(87) & vbCrLf)
                     PDA_log("OBG: writing transponders: connection problem to ELS-P/AccessManager [0061]")
                     AppendText(t(45) & vbCrLf)
@@ -1083,14 +1083,14 @@ End_Of_OBG_for_ELSP:
         Dim TDC8_idc_lc As Integer
         Dim TDC8_lookup As Byte
         Dim LOC_Flag, in1, in2, porti As Byte
-        Dim sound As Byte
+        Dim authResult As Byte
         Dim s2 As Byte
         Dim written As Integer
-        Dim filler2 As Integer
+        Dim trdCount As Integer
         Dim i, j As Integer
         Dim Data As String
         Dim Data2 As String
-        Dim key As String
+        Dim trdFirstName As String
         Dim DeviceName As String
         Dim DOM_ID As String
         Dim msg As String
@@ -1540,7 +1540,7 @@ End_Of_OBG_for_ELSP:
                 End If
 
                 Data2 = New String(dllChr(0), 21)
-                key = New String(dllChr(0), 21)
+                trdFirstName = New String(dllChr(0), 21)
                 Data = New String(dllChr(0), 21)
 
                 If PROGRAM_TRANSPONDERS = True Then
@@ -1551,15 +1551,15 @@ End_Of_OBG_for_ELSP:
                     End If
                     written = 0
                     AppendText(t(96) & vbCrLf)
-                    filler2 = 0
+                    trdCount = 0
                     ' As in LSort_PROTECTOR, the firmware query is repeated during the scan to
                     ' keep the device answering. Here a failed query aborts the whole step.
                     TIME_PASSED(0)
                     For i = 0 To 2999
-                        If ELS_DBgetTransponder(i, TDC8_idc_hc, TDC8_idc_lc, Data2, key, Data) = 1 AndAlso ELS_DBreadLOC(DeviceID, i, LOC_Flag, in1, in2, porti) = 1 Then
-                            sortTRD(filler2) = hex0(TDC8_idc_hc, 2) & hex0(TDC8_idc_lc, 8)
-                            sortID(filler2) = i
-                            filler2 = filler2 + 1
+                        If ELS_DBgetTransponder(i, TDC8_idc_hc, TDC8_idc_lc, Data2, trdFirstName, Data) = 1 AndAlso ELS_DBreadLOC(DeviceID, i, LOC_Flag, in1, in2, porti) = 1 Then
+                            sortTRD(trdCount) = hex0(TDC8_idc_hc, 2) & hex0(TDC8_idc_lc, 8)
+                            sortID(trdCount) = i
+                            trdCount = trdCount + 1
                         End If
                         If TIME_PASSED(800) > 0 Then
                             If PROTECTOR_getDeviceFirmware(DOM_Version, DOM_Type, DOM_Serial, DOM_Hardware) = 0 Then
@@ -1573,19 +1573,19 @@ End_Of_OBG_for_ELSP:
                     ' The limits are checked in this order: 300 when a DB mode is on, 1000 for
                     ' record type 64 (DeviceType from the database, not the device type found by
                     ' the search), and 3000 for any device.
-                    If DbModeOn And filler2 > 300 Then
-                        AppendText(t(101) & filler2)
-                        PDA_log("OBG: too many transponders (" & filler2 & ") for this device! [0057]")
+                    If DbModeOn And trdCount > 300 Then
+                        AppendText(t(101) & trdCount)
+                        PDA_log("OBG: too many transponders (" & trdCount & ") for this device! [0057]")
                         GoTo End_Of_OBG_for_Dom
                     End If
-                    If DeviceType = 64 And filler2 > 1000 Then
-                        AppendText(t(102) & filler2)
-                        PDA_log("OBG: too many transponders (" & filler2 & ") for this device! [0057]")
+                    If DeviceType = 64 And trdCount > 1000 Then
+                        AppendText(t(102) & trdCount)
+                        PDA_log("OBG: too many transponders (" & trdCount & ") for this device! [0057]")
                         GoTo End_Of_OBG_for_Dom
                     End If
-                    If filler2 > 3000 Then
-                        AppendText(t(99) & filler2)
-                        PDA_log("OBG: too many transponders (" & filler2 & ") for this device! [0057]")
+                    If trdCount > 3000 Then
+                        AppendText(t(99) & trdCount)
+                        PDA_log("OBG: too many transponders (" & trdCount & ") for this device! [0057]")
                         GoTo End_Of_OBG_for_Dom
                     End If
                     If PROTECTOR_getDeviceFirmware(DOM_Version, DOM_Type, DOM_Serial, DOM_Hardware) = 0 Then
@@ -1596,17 +1596,17 @@ End_Of_OBG_for_ELSP:
                     StatusBar(1)
                     AppendText(t(97) & " ..." & vbCrLf)
                     DoEvents()
-                    LSort_PROTECTOR(0, filler2 - 1)
+                    LSort_PROTECTOR(0, trdCount - 1)
 
                     AppendText(t(13) & " ")
 
-                    For j = 0 To filler2 - 1
+                    For j = 0 To trdCount - 1
                         If ELS_DBreadLOC(DeviceID, sortID(j), LOC_Flag, in1, in2, porti) = 1 Then
-                            ELS_DBgetTransponder(sortID(j), TDC8_idc_hc, TDC8_idc_lc, Data2, key, Data)
+                            ELS_DBgetTransponder(sortID(j), TDC8_idc_hc, TDC8_idc_lc, Data2, trdFirstName, Data)
                             TDC8_lookup = dllMID(Data, 12)
                             If TDC8_idc_hc < 255 Then ' valid transponder type code <> FF
-                                sound = PROTECTOR_addAuthorisation(TDC8_idc_hc, TDC8_idc_lc, TDC8_lookup, dllMID(Data, 1), dllMID(Data, 2), dllMID(Data, 3), dllMID(Data, 4), dllMID(Data, 5), dllMID(Data, 6), dllMID(Data, 7), dllMID(Data, 8), dllMID(Data, 9), dllMID(Data, 10), LOC_Flag, dllMID(Data, 11), porti)
-                                Select Case sound
+                                authResult = PROTECTOR_addAuthorisation(TDC8_idc_hc, TDC8_idc_lc, TDC8_lookup, dllMID(Data, 1), dllMID(Data, 2), dllMID(Data, 3), dllMID(Data, 4), dllMID(Data, 5), dllMID(Data, 6), dllMID(Data, 7), dllMID(Data, 8), dllMID(Data, 9), dllMID(Data, 10), LOC_Flag, dllMID(Data, 11), porti)
+                                Select Case authResult
                                     Case 0
                                         AppendText(t(87) & " - ID=" & sortID(j) & vbCrLf)
                                         AppendText(t(45) & vbCrLf)
@@ -1621,7 +1621,7 @@ End_Of_OBG_for_ELSP:
                             End If
                         End If
                         If (j Mod 40) = 0 Then
-                            StatusBar(CSng(j / filler2))
+                            StatusBar(CSng(j / trdCount))
                             DoEvents()
                             If Not go Then
                                 GoTo End_Of_OBG_for_Dom
@@ -1629,19 +1629,19 @@ End_Of_OBG_for_ELSP:
                         End If
                     Next j
 
-                    sound = PROTECTOR_flushAuthorisations()
-                    If sound = 1 Then
+                    authResult = PROTECTOR_flushAuthorisations()
+                    If authResult = 1 Then
                         AppendText(t(88) & "." & vbCrLf)
                         AppendText(written & " " & t(89) & vbCrLf)
                         PDA_log(String.Format("OBG: wrote transponder rights to {0} [0059]", ProtectorName))
                     End If
-                    If sound = 2 Then
+                    If authResult = 2 Then
                         AppendText(t(86) & vbCrLf)
                         PDA_log(String.Format("OBG: writing transponders: denied by {0} [0060]", ProtectorName))
                         AppendText(t(45) & vbCrLf)
                         GoTo End_Of_OBG_for_Dom
                     End If
-                    If sound = 0 Then
+                    If authResult = 0 Then
                         AppendText(t(87) & vbCrLf)
                         PDA_log(String.Format("OBG: writing transponders: connection problem to {0} [0061]", ProtectorName))
                         AppendText(t(45) & vbCrLf)
