@@ -398,7 +398,7 @@ L1:
     Public Function regenerateComPortsINVISIBLE() As Integer
         Dim f As Byte
         Dim regVAL As String
-        Dim SN As String
+        Dim regPort As String
 
         ' Both flags are cleared here and in the DLL first, so only the mode read below ends up
         ' set.
@@ -411,7 +411,7 @@ L1:
         ELS_MOBILE.ActisysComPort = 1
 
         regVAL = readReg("ACTISYS_COMPORT")
-        SN = readReg("TLPORT")
+        regPort = readReg("TLPORT")
 
         ELS_MOBILE.ActisysComPort = 1
         ELS_MOBILE.TLPort = 1
@@ -420,7 +420,7 @@ L1:
             If (regVAL = ("COM" & CStr(f) & ":")) Then
                 ELS_MOBILE.ActisysComPort = f
             End If
-            If (SN = ("COM" & CStr(f) & ":")) Then
+            If (regPort = ("COM" & CStr(f) & ":")) Then
                 ELS_MOBILE.TLPort = f
             End If
         Next f
@@ -447,13 +447,13 @@ L1:
         ' PC-COM
         ELS_MOBILE.PCcomPort = 1
         regVAL = readReg("PC_COMPORT")
-        SN = readReg("PC_COMPORTADDR")
+        regPort = readReg("PC_COMPORTADDR")
         If (regVAL <> "NET (TCP/IP)") Then
-            If Left(SN, 3) = "COM" Then
+            If Left(regPort, 3) = "COM" Then
                 Try
-                    SN = Right(SN, SN.Length - 3)
+                    regPort = Right(regPort, regPort.Length - 3)
                     ' Text that is not a number from 0 to 255 falls back to port 1.
-                    f = CByte(SN)
+                    f = CByte(regPort)
                 Catch ex As Exception
                     f = 1
                 End Try
@@ -466,7 +466,7 @@ L1:
             domComDll_setACTIVESYNC(1)
             ELS_MOBILE.PCcomPort = 1
             ' In network mode the address text itself is passed on as the host address.
-            ELS_MOBILE.HOSTADDR = SN
+            ELS_MOBILE.HOSTADDR = regPort
             domComDll_setHOSTADDR(ELS_MOBILE.HOSTADDR)
         ElseIf (regVAL = "IR") Then
             ELS_MOBILE.PCINFRARED = True
