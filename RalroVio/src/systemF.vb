@@ -255,18 +255,15 @@ Friend Class systemF
             Call DLL_CloseDatabase()
             ' The third argument overwrites an existing file of the same name on the card without
             ' asking.
+            Dim msg As String = t(20), style As MsgBoxStyle = MsgBoxStyle.Information + MsgBoxStyle.OkOnly
             Try
                 System.IO.File.Copy(WorkingDir & "ELSmobile.db", SaveFileDialog1.FileName, True)
             Catch ex As Exception
-                MousePointer = mpDefault
-                Unloading = True
-                MsgBox1(ex.Message, MsgBoxStyle.Critical, "[!]")
-                DialogResult = Windows.Forms.DialogResult.OK 'hide systemF
-                Exit Sub
+                msg = ex.Message : style = MsgBoxStyle.Critical
             End Try
             MousePointer = mpDefault
             Unloading = True
-            MsgBox1(t(20), MsgBoxStyle.Information + MsgBoxStyle.OkOnly, "[!]")
+            MsgBox1(msg, style, "[!]")
             '----------------------- BE CAREFUL:: INSIDE THE USER FORM
             DialogResult = Windows.Forms.DialogResult.OK 'hide systemF
         End If
@@ -288,18 +285,15 @@ Friend Class systemF
             Call DLL_CloseDatabase()
             ' The chosen file replaces the working database with no further confirmation; the old
             ' contents are lost.
+            Dim msg As String = t(20), style As MsgBoxStyle = MsgBoxStyle.Information + MsgBoxStyle.OkOnly
             Try
                 System.IO.File.Copy(OpenFileDialog1.FileName, WorkingDir & "ELSmobile.db", True)
             Catch ex As Exception
-                MousePointer = mpDefault
-                Unloading = True
-                MsgBox1(ex.Message, MsgBoxStyle.Critical, "[!]")
-                DialogResult = Windows.Forms.DialogResult.OK 'hide systemF
-                Exit Sub
+                msg = ex.Message : style = MsgBoxStyle.Critical
             End Try
             MousePointer = mpDefault
             Unloading = True
-            MsgBox1(t(20), MsgBoxStyle.Information + MsgBoxStyle.OkOnly, "[!]")
+            MsgBox1(msg, style, "[!]")
             '----------------------- BE CAREFUL:: INSIDE THE USER FORM
             DialogResult = Windows.Forms.DialogResult.OK 'hide systemF
         End If
