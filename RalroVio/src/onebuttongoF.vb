@@ -360,7 +360,6 @@ Friend Class onebuttongoF
         If DeviceID = 200 Then
             AppendText(AddHdLR(t(98)) & vbCrLf)
             AppendText(t(80) & vbCrLf)
-            success = False
             GoTo End_Of_OBG_for_ELSP
         End If
 
@@ -1111,7 +1110,6 @@ End_Of_OBG_for_ELSP:
         If DeviceID = 200 Then
             AppendText(AddHdLR(t(98)) & vbCrLf)
             AppendText(t(80) & vbCrLf)
-            success = False
 
         Else
 
