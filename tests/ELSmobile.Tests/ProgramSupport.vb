@@ -121,6 +121,9 @@ Friend Class Dialogs
         If top Is Nothing Then IdleTicks = 0 : Exit Sub
         ' A window whose step still runs (e.g. in a DoEvents before the dialog it opens) waits.
         If Busy.Contains(top) Then Exit Sub
+        ' So does a program window whose own code still runs below this tick, e.g. a Shown handler
+        ' in a DoEvents.
+        If top.GetType().Assembly Is GetType(RalroVio.eventsF).Assembly AndAlso New StackTrace().GetFrames().Any(Function(fr) fr.GetMethod()?.DeclaringType Is top.GetType()) Then Exit Sub
         ' A window newly on top is left one tick, so that its Shown handlers have run.
         If top IsNot Seen Then Seen = top : Exit Sub
         Dim isFor As Func(Of Form, Boolean) = Nothing
