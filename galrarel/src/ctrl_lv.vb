@@ -848,8 +848,8 @@ ERR_OLEDROP:
                 If J0 = 0 Then
                     x.Append(xItem.Text)
                 Else
-                    ' Every item needs a subitem for each column. xSubItems pads the missing ones.
-                    x.Append(Delim & xItem.SubItems(J0).Text)
+                    ' An item with fewer subitems than columns gives empty cells for the rest.
+                    x.Append(Delim & If(J0 < xItem.SubItems.Count, xItem.SubItems(J0).Text, ""))
                 End If
             Next J0
             x.Append(vbCrLf)
@@ -874,7 +874,7 @@ ERR_OLEDROP:
                     If J0 = 0 Then
                         x.Append(xItem.Text)
                     Else
-                        x.Append(Delim & xItem.SubItems(J0).Text)
+                        x.Append(Delim & If(J0 < xItem.SubItems.Count, xItem.SubItems(J0).Text, ""))
                     End If
                 Next J0
                 x.Append(vbCrLf)

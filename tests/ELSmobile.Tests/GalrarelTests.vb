@@ -28,6 +28,9 @@ Public Class GalrarelTests
             If Not IsHandleCreated Then CreateHandle() ' Mono sorts only a shown list
             OnColumnClick(New ColumnClickEventArgs(i))
         End Sub
+        Sub Press(ByVal k As Keys)
+            OnKeyDown(New KeyEventArgs(k))
+        End Sub
         Function Col(ByVal i As Integer) As String
             Return String.Join(",", Items.Cast(Of ListViewItem).Select(Function(x) x.SubItems(i).Text))
         End Function
@@ -206,12 +209,13 @@ Public Class GalrarelTests
         Assert.Equal("100,10,9", lv.Col(1))
     End Sub
 
-    ' ctrl_lv: the selected rows are counted and listed, at most as many as asked, and UnSelectAll
-    ' clears them.
+    ' ctrl_lv: the selected rows are counted and listed, at most as many as asked, copied with
+    ' Ctrl+C (a missing subitem gives an empty cell), and UnSelectAll clears them.
     <Fact>
-    Sub Lv_SelectionIsCountedListedAndCleared()
-        Using f As New Form, lv As New galrarel.ctrl_lv With {.MultiSelect = True}
+    Sub Lv_SelectionIsCountedListedCopiedAndCleared()
+        Using f As New Form, lv As New Lv With {.MultiSelect = True}
             lv.Columns.Add("Door")
+            lv.Columns.Add("No")
             For Each r In {"Front", "Store", "Gate", "Yard"}
                 lv.Items.Add(r).Selected = r <> "Store"
             Next
@@ -219,8 +223,13 @@ Public Class GalrarelTests
             f.Show()
             Assert.Equal(3, lv.SelectCount)
             Assert.Equal("Front; Gate; ...", lv.SelectedItemsString(2, ";"))
+            lv.Press(Keys.Control Or Keys.C)
+            Assert.Equal("Front" & vbTab & vbCrLf & "Gate" & vbTab & vbCrLf & "Yard" & vbTab & vbCrLf, Clipboard.GetText)
             lv.UnSelectAll()
             Assert.Equal({0, 0}, {lv.SelectCount, lv.SelectedIndices.Count})
+            lv.Items(1).Selected = True
+            lv.Press(Keys.Control Or Keys.C)
+            Assert.Equal("Store" & vbTab & vbCrLf, Clipboard.GetText)
         End Using
     End Sub
 
