@@ -785,7 +785,7 @@ ERR_ITEM:
         ' dragged.
         lv_ClickX()
         Dim DoEffect As DragDropEffects = Me.DoDragDrop(xData, DragDropEffects.Move)
-        If DoEffect = DragDropEffects.Copy Then
+        If DoEffect = DragDropEffects.Move Then
             RemoveSelectedItems()
         End If
 ENDP_OLEDROP:

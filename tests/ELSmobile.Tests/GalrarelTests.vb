@@ -233,6 +233,41 @@ Public Class GalrarelTests
         End Using
     End Sub
 
+    ' ctrl_lv: a selected row dragged (with the real pointer, by xdotool) and dropped on a list
+    ' that takes it moves there and leaves the source list. It runs on the one UI thread that the
+    ' program's tests share, so no other thread reads the drag's X events.
+    <Fact>
+    Sub Lv_DraggedRowsMoveToTheTarget()
+        UI.Run(Sub()
+            Using f As New Form With {.StartPosition = FormStartPosition.Manual, .Location = Point.Empty, .ClientSize = New Size(400, 200)},
+                  src As New Lv With {.AllowDrag = True, .AllowDrop = True, .Bounds = New Rectangle(0, 0, 190, 200)},
+                  dst As New Lv With {.AllowDrop = True, .Bounds = New Rectangle(210, 0, 190, 200)}
+                src.Columns.Add("Door", 150)
+                For Each r In {"Front", "Store", "Gate"}
+                    src.Items.Add(r, r, 0)
+                Next
+                AddHandler src.xStartDrag, Sub(ByRef ok As Boolean) ok = True
+                AddHandler dst.DragDrop, Sub(o, e)
+                                             For Each n In CType(e.Data.GetData(DataFormats.FileDrop), IEnumerable)
+                                                 dst.Items.Add(CStr(n))
+                                             Next
+                                         End Sub
+                f.Controls.AddRange({src, dst})
+                f.Show()
+                Application.DoEvents()
+                Dim r0 = src.Items(0).Bounds, a = src.PointToScreen(New Point(r0.X + 20, r0.Y + r0.Height \ 2)), b = dst.PointToScreen(New Point(50, r0.Y + r0.Height \ 2))
+                Using p = Process.Start("xdotool", String.Format("mousemove {0} {1} mousedown 1 sleep 0.3 mousemove {2} {1} sleep 0.3 mousemove {3} {4} sleep 0.3 mousemove {5} {4} sleep 0.3 mouseup 1", a.X, a.Y, a.X + 10, b.X, b.Y, b.X + 10))
+                    Dim endAt = Now.AddSeconds(10)
+                    Do Until p.HasExited AndAlso dst.Items.Count > 0 OrElse Now > endAt
+                        Application.DoEvents()
+                    Loop
+                End Using
+                Application.DoEvents()
+                Assert.Equal({"Store,Gate", "Front"}, {src.Col(0), dst.Col(0)})
+            End Using
+        End Sub)
+    End Sub
+
     ' ctrl_tv.NodeSorted sorts the children of that node only, in the given order, ignoring case,
     ' numbers by value.
     <Fact>
